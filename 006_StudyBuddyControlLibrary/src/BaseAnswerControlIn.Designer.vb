@@ -1,0 +1,33 @@
+Partial Class BaseAnswerControlIn
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ttpToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents dlgOpenFile As System.Windows.Forms.OpenFileDialog
+
+    'UserControl overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.ttpToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.dlgOpenFile = New System.Windows.Forms.OpenFileDialog
+        '
+        'dlgOpenFile
+        '
+        Me.dlgOpenFile.RestoreDirectory = True
+    End Sub
+
+End Class
