@@ -107,4 +107,8 @@ Implements IResources
 		End Get
 	End Property
 
+	Public Sub HandleError(ByVal ex As Exception, Optional ByVal info As String = "Error") Implements IResources.HandleError
+		ErrorHandler.HandleError(ex, Nothing, info)
+	End Sub
+
 End Class
