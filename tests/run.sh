@@ -4,7 +4,8 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build StudyBuddy.sln -nologo -v q
-runner="$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)"
+# The tests project copies the runner beside the tests: Application.StartupPath is the runner's folder.
+runner=xunit.console.exe
 out=tests/bin/Debug/net48
 rc=0
 ( cd "$out" && xvfb-run -a mono "$runner" StudyBuddy.Tests.dll -xml results.xml -parallel none ) || rc=$?

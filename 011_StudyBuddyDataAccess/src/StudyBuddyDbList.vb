@@ -440,7 +440,7 @@ Public Class StudyBuddyDbList
     ' Sort
     ' Once sorted the Save method does not save the sort.
     ' Need to do a Sort followed by a Load.
-    Public Overridable Sub Sort()
+    Public Overridable Sub Sort() Implements ISortableList.Sort
         ' Sorts only the in-memory list; the table rows keep their order.
         _objList.Sort()
 

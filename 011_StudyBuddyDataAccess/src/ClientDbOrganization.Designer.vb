@@ -1,0 +1,130 @@
+'''<summary>
+'''Represents a strongly typed in-memory cache of data.
+'''</summary>
+<Global.System.Serializable(), _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"), _
+ Global.System.Diagnostics.DebuggerStepThrough(), _
+ Global.System.ComponentModel.ToolboxItem(True)> _
+Public Class ClientDbOrganization
+    Inherits Global.System.Data.DataSet
+
+    Private table_Table As _TableDataTable
+
+    Public Sub New()
+        MyBase.New()
+        Me.InitClass()
+    End Sub
+
+    Public ReadOnly Property _Table() As _TableDataTable
+        Get
+            Return Me.table_Table
+        End Get
+    End Property
+
+    Private Sub InitClass()
+        Me.DataSetName = "ClientDbOrganization"
+        Me.Locale = New Global.System.Globalization.CultureInfo("en-US")
+        Me.table_Table = New _TableDataTable()
+        Me.Tables.Add(Me.table_Table)
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Class _TableDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+
+        Friend columnOrganizationId As Global.System.Data.DataColumn
+        Friend columnOrganizationCode As Global.System.Data.DataColumn
+        Friend columnOrganization As Global.System.Data.DataColumn
+        Friend columnPassword As Global.System.Data.DataColumn
+
+        Friend Sub New()
+            MyBase.New("Table")
+            Me.InitClass()
+        End Sub
+
+        Public Function FindByOrganizationId(ByVal OrganizationId As Integer) As _TableRow
+            Return CType(Me.Rows.Find(New Object() {OrganizationId}), _TableRow)
+        End Function
+
+        Public Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator()
+        End Function
+
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New _TableDataTable()
+        End Function
+
+        Private Sub InitClass()
+            Me.columnOrganizationId = New Global.System.Data.DataColumn("OrganizationId", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnOrganizationId)
+            Me.columnOrganizationCode = New Global.System.Data.DataColumn("OrganizationCode", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnOrganizationCode)
+            Me.columnOrganization = New Global.System.Data.DataColumn("Organization", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnOrganization)
+            Me.columnPassword = New Global.System.Data.DataColumn("Password", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnPassword)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("ClientDbOrganizationKey1", New Global.System.Data.DataColumn() {Me.columnOrganizationId}, True))
+        End Sub
+
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New _TableRow(builder)
+        End Function
+
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(_TableRow)
+        End Function
+    End Class
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Class _TableRow
+        Inherits Global.System.Data.DataRow
+
+        Private table_Table As _TableDataTable
+
+        Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
+            MyBase.New(rb)
+            Me.table_Table = CType(Me.Table, _TableDataTable)
+        End Sub
+
+        Public Property OrganizationId() As Integer
+            Get
+                Return CType(Me(Me.table_Table.columnOrganizationId), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me(Me.table_Table.columnOrganizationId) = value
+            End Set
+        End Property
+
+        Public Property OrganizationCode() As String
+            Get
+                Return CType(Me(Me.table_Table.columnOrganizationCode), String)
+            End Get
+            Set(ByVal value As String)
+                Me(Me.table_Table.columnOrganizationCode) = value
+            End Set
+        End Property
+
+        Public Property Organization() As String
+            Get
+                Return CType(Me(Me.table_Table.columnOrganization), String)
+            End Get
+            Set(ByVal value As String)
+                Me(Me.table_Table.columnOrganization) = value
+            End Set
+        End Property
+
+        Public Property Password() As String
+            Get
+                Return CType(Me(Me.table_Table.columnPassword), String)
+            End Get
+            Set(ByVal value As String)
+                Me(Me.table_Table.columnPassword) = value
+            End Set
+        End Property
+
+        Public Function IsPasswordNull() As Boolean
+            Return Me.IsNull(Me.table_Table.columnPassword)
+        End Function
+    End Class
+End Class

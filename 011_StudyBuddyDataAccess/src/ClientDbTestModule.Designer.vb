@@ -1,0 +1,126 @@
+'''<summary>
+'''Represents a strongly typed in-memory cache of data.
+'''</summary>
+<Global.System.Serializable(), _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"), _
+ Global.System.Diagnostics.DebuggerStepThrough(), _
+ Global.System.ComponentModel.ToolboxItem(True)> _
+Public Class ClientDbTestModule
+    Inherits Global.System.Data.DataSet
+
+    Private table_Table As _TableDataTable
+
+    Public Sub New()
+        MyBase.New()
+        Me.InitClass()
+    End Sub
+
+    Public ReadOnly Property _Table() As _TableDataTable
+        Get
+            Return Me.table_Table
+        End Get
+    End Property
+
+    Private Sub InitClass()
+        Me.DataSetName = "ClientDbTestModule"
+        Me.Locale = New Global.System.Globalization.CultureInfo("en-US")
+        Me.table_Table = New _TableDataTable()
+        Me.Tables.Add(Me.table_Table)
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Class _TableDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+
+        Friend columnTestId As Global.System.Data.DataColumn
+        Friend columnTestVer As Global.System.Data.DataColumn
+        Friend columnModuleId As Global.System.Data.DataColumn
+        Friend columnModuleVer As Global.System.Data.DataColumn
+
+        Friend Sub New()
+            MyBase.New("Table")
+            Me.InitClass()
+        End Sub
+
+        Public Function FindByTestIdTestVerModuleIdModuleVer(ByVal TestId As System.Guid, ByVal TestVer As Integer, ByVal ModuleId As System.Guid, ByVal ModuleVer As Integer) As _TableRow
+            Return CType(Me.Rows.Find(New Object() {TestId, TestVer, ModuleId, ModuleVer}), _TableRow)
+        End Function
+
+        Public Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator()
+        End Function
+
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New _TableDataTable()
+        End Function
+
+        Private Sub InitClass()
+            Me.columnTestId = New Global.System.Data.DataColumn("TestId", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnTestId)
+            Me.columnTestVer = New Global.System.Data.DataColumn("TestVer", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnTestVer)
+            Me.columnModuleId = New Global.System.Data.DataColumn("ModuleId", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnModuleId)
+            Me.columnModuleVer = New Global.System.Data.DataColumn("ModuleVer", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            Me.Columns.Add(Me.columnModuleVer)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("ClientDbTestModuleKey1", New Global.System.Data.DataColumn() {Me.columnTestId, Me.columnTestVer, Me.columnModuleId, Me.columnModuleVer}, True))
+        End Sub
+
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New _TableRow(builder)
+        End Function
+
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(_TableRow)
+        End Function
+    End Class
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Class _TableRow
+        Inherits Global.System.Data.DataRow
+
+        Private table_Table As _TableDataTable
+
+        Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
+            MyBase.New(rb)
+            Me.table_Table = CType(Me.Table, _TableDataTable)
+        End Sub
+
+        Public Property TestId() As System.Guid
+            Get
+                Return CType(Me(Me.table_Table.columnTestId), System.Guid)
+            End Get
+            Set(ByVal value As System.Guid)
+                Me(Me.table_Table.columnTestId) = value
+            End Set
+        End Property
+
+        Public Property TestVer() As Integer
+            Get
+                Return CType(Me(Me.table_Table.columnTestVer), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me(Me.table_Table.columnTestVer) = value
+            End Set
+        End Property
+
+        Public Property ModuleId() As System.Guid
+            Get
+                Return CType(Me(Me.table_Table.columnModuleId), System.Guid)
+            End Get
+            Set(ByVal value As System.Guid)
+                Me(Me.table_Table.columnModuleId) = value
+            End Set
+        End Property
+
+        Public Property ModuleVer() As Integer
+            Get
+                Return CType(Me(Me.table_Table.columnModuleVer), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me(Me.table_Table.columnModuleVer) = value
+            End Set
+        End Property
+    End Class
+End Class
