@@ -1,5 +1,5 @@
 Imports StudyBuddy.BusinessLogic.Question
-Imports StudyBuddy.IResources
+Imports StudyBuddy
 
 ''' <summary>
 ''' Placeholder panel shown when no module or question is selected. It has no answers, so clearing

@@ -32,7 +32,7 @@ Public Class Answer
     ''' once, under the field's name.
     ''' </summary>
     <XmlIgnore()> _
-    Public Property e() As String
+    Public Property Answer() As String
         Get
             Return Text
         End Get

@@ -93,7 +93,7 @@ Public Class Category
     End Property
 
     ' function for combo box
-    <Xml.Serialization.XmlIgnore()> Public Property d() As String
+    <Xml.Serialization.XmlIgnore()> Public Property Category() As String
         Get
             Return Name
         End Get

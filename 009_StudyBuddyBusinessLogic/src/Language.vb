@@ -59,7 +59,7 @@ Public Class Language
         End Set
     End Property
 
-    Public Property c() As Object
+    Public Property Language() As Object
         Get
             Return m_sLanguage
         End Get

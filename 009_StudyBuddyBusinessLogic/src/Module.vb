@@ -372,4 +372,8 @@ Public Class ModuleVerifyFailure
         _failType = failType
     End Sub
 
+    Public Sub New(ByVal m As ModuleVer, ByVal failType As ModuleVerifyFailureType, ByVal tbl As StudyBuddy.DataAccess.Table)
+        Me.New(m, failType)
+    End Sub
+
 End Class

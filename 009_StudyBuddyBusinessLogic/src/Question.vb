@@ -250,7 +250,7 @@ Imports StudyBuddy.Common
     ''' <summary>
     ''' Reads and writes Text directly.
     ''' </summary>
-    <XmlIgnore()> Public Property b() As String
+    <XmlIgnore()> Public Property Question() As String
         Get
             Return Text
         End Get

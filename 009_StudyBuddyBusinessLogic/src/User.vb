@@ -7,6 +7,8 @@ Public Class User
   Public Enum Security
 	Teacher = 1
     Student = 2
+    Developer = 3
+    [Exit] = 4
   End Enum
 
   Public Shared Function Login(ByVal usr As User, ByVal pwd As String) As Boolean

@@ -1,0 +1,107 @@
+''' <summary>
+''' The answer editor of the topic builder. It holds the question, module and current answer that
+''' its child controls read and write through TopControl, and shows BlankIn while there is no
+''' question and AnswerListIn when there is one.
+''' </summary>
+Public Class AnswerControlIn
+    Inherits System.Windows.Forms.UserControl
+
+    Private m_question As BusinessLogic.Question
+    Private m_module As BusinessLogic.ModuleVer
+    Private m_currentAnswer As BusinessLogic.Answer
+    Private m_bAutoSave As Boolean
+    Private m_answerCtrl As BaseAnswerControlIn
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the module, with the edits made to its questions, when AutoSave is on.
+    ''' </summary>
+    Public Sub DoAutoSave()
+        If AutoSave AndAlso Not ModuleVer Is Nothing Then
+            ModuleVer.Save()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' While it is off, the child controls do not write their fields into the answers.
+    ''' </summary>
+    Public Property AutoSave() As Boolean
+        Get
+            Return m_bAutoSave
+        End Get
+        Set(ByVal Value As Boolean)
+            m_bAutoSave = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Setting a question makes its first answer the current one and rebuilds the child control.
+    ''' </summary>
+    Public Property Question() As BusinessLogic.Question
+        Get
+            Return m_question
+        End Get
+        Set(ByVal Value As BusinessLogic.Question)
+            m_question = Value
+            m_currentAnswer = Nothing
+            If Not Value Is Nothing AndAlso Value.Answers.Count > 0 Then
+                m_currentAnswer = Value.Answers(0)
+            End If
+            UpdateControl()
+        End Set
+    End Property
+
+    Public Property ModuleVer() As BusinessLogic.ModuleVer
+        Get
+            Return m_module
+        End Get
+        Set(ByVal Value As BusinessLogic.ModuleVer)
+            m_module = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property AnswerList() As BusinessLogic.AnswerList
+        Get
+            If m_question Is Nothing Then Return Nothing
+            Return m_question.Answers
+        End Get
+    End Property
+
+    Public Property CurrentAnswer() As BusinessLogic.Answer
+        Get
+            Return m_currentAnswer
+        End Get
+        Set(ByVal Value As BusinessLogic.Answer)
+            m_currentAnswer = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Replaces the child control with the one for the current question and shows its answers.
+    ''' </summary>
+    Public Sub UpdateControl()
+        Dim ctrl As BaseAnswerControlIn
+        If m_question Is Nothing Then
+            ctrl = New BlankIn(Me)
+        Else
+            ctrl = New AnswerListIn(Me)
+        End If
+        ctrl.Validate(m_question)
+        ctrl.Dock = DockStyle.Fill
+        If Not m_answerCtrl Is Nothing Then m_answerCtrl.Dispose()
+        m_answerCtrl = ctrl
+        Controls.Add(ctrl)
+        DisplayAnswers()
+    End Sub
+
+    Public Sub DisplayAnswers()
+        m_answerCtrl.DisplayAnswers()
+    End Sub
+
+End Class
