@@ -4,7 +4,7 @@ Module Main
     ''' </summary>
     <STAThread()>
     Function Main() As Integer
-        Dim StupWiz As New StudyBuddy.SharedLibrary.fclsSetupWizard
+        Dim StupWiz As New IxvoRia.SharedLibrary.fclsSetupWizard
 
         ' Blocks until the wizard form closes.
         Application.Run(StupWiz)

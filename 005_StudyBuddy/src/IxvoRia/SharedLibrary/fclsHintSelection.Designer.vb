@@ -1,7 +1,7 @@
 Namespace IxvoRia.SharedLibrary
 
 Partial Class fclsHintSelection
-    Inherits IxvoRiaForm
+    Inherits StudyBuddyForm
 
     Friend WithEvents lblPenaltyWarning As Label
     Friend WithEvents lblTitle As Label

@@ -1,6 +1,6 @@
 Namespace IxvoRia.SharedLibrary
 Public Class fclsHintSelection
-    Inherits IxvoRiaForm
+    Inherits StudyBuddyForm
 
     Private m_dHintsMultiplier As Integer = 1
     Private m_iNbrOfHints As Integer = 0    'Number of hints available for current question
@@ -226,7 +226,7 @@ Public Class fclsHintSelection
     Private Sub CalculateHintPenalty()
         ' Practice tests never lose points and hide both point labels. A multiplier of 0 or less
         ' does the same.
-        If Not Exam.TestLevel = BusinessLogic.ExamLevel.PRACTICE And m_dHintsMultiplier > 0 Then
+        If Not Exam.TestLevel = BusinessLogic.ExamLevel.OpenBook And m_dHintsMultiplier > 0 Then
             ' The share is 1 divided by the hint count, rounded to two places: with 3 hints each
             ' one costs 0.33, with 7 hints each one costs 0.14. With a count of 0, the division
             ' gives Double infinity rather than raising an error.

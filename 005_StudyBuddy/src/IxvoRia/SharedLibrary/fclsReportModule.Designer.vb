@@ -1,6 +1,6 @@
 Namespace IxvoRia.SharedLibrary
 Partial Class fclsReportModule
-    Inherits IxvoRiaForm
+    Inherits StudyBuddyForm
 
     'Form overrides dispose to clean up the component list.
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)

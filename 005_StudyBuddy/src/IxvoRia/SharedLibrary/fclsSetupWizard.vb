@@ -5,7 +5,7 @@ Imports IxvoRia.BusinessLogic
 Namespace IxvoRia.SharedLibrary
 
 Partial Public Class fclsSetupWizard
-    Inherits IxvoRiaForm
+    Inherits StudyBuddyForm
 
     Private teacher As User
     Private student As User
@@ -89,7 +89,7 @@ Partial Public Class fclsSetupWizard
                 Else
                     ' The new account is only in memory until the page's Leave saves it.
                     teacher = User.NewUser("Teacher")
-                    teacher.SecurityCode = User.Security.wbAdministrator
+                    teacher.SecurityCode = User.Security.Teacher
                     teacher.FirstName = "Teacher"
                 End If
             End If
@@ -158,7 +158,7 @@ Partial Public Class fclsSetupWizard
                         student = CType(User.All(0), User)
                     Else
                         student = User.NewUser("Student")
-                        student.SecurityCode = User.Security.wbBasic
+                        student.SecurityCode = User.Security.Student
                         student.FirstName = "Student"
                     End If
                 End If

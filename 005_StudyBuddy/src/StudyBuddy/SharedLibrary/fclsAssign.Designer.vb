@@ -1,6 +1,6 @@
 Namespace StudyBuddy.SharedLibrary
 Partial Class fclsAssign
-    Inherits StudyBuddy.SharedLibrary.StudyBuddyForm
+    Inherits StudyBuddy.StudyBuddyForm
 
     Friend WithEvents cboTeacher As System.Windows.Forms.ComboBox
     Friend WithEvents chkCombineModules As System.Windows.Forms.CheckBox

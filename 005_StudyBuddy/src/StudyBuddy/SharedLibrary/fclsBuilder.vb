@@ -274,7 +274,7 @@ Public Class fclsBuilder
                         gbQuestion.Text = "Word"
                         lblQuestionFont.Visible = False
                         nudQuestionFont.Visible = False
-                    Case Question.QuestionType.MultiplePicture
+                    Case Question.QuestionType.MultiplePictures
                         chkAnswersRotate.Visible = True
                 End Select
 

@@ -18,7 +18,6 @@ Namespace StudyBuddy.SharedLibrary
 
 		' variabe denoting total search price
 
-		Private Const LVM_GETCOUNTPERPAGE As Long = 4136
 
 #End Region
 

@@ -463,7 +463,7 @@ Public Class fclsMain
             ' This is true unless the level is Test and the answer is wrong. Only in that case
             ' does the question stay current for another try, without counting toward the sleep
             ' countdown.
-            If (CurrentExamTest.TestLevel = ExamLevel.Test And Not m_AnswerControl.IsCorrect) = False Then
+            If (CurrentExamTest.TestLevel = ExamLevel.MidTerm And Not m_AnswerControl.IsCorrect) = False Then
                 ' Max keeps both countdowns at zero or above; CheckForSleep treats anything below
                 ' 1 as time to sleep.
                 m_iRemainingToDelay = Max(m_iRemainingToDelay - 1, 0)
@@ -481,7 +481,7 @@ Public Class fclsMain
             If CurrentExamTest.Completed Then
                 EndOfTest()
             Else
-                If (CurrentExamTest.TestLevel = ExamLevel.Test And Not m_AnswerControl.IsCorrect) = False Then
+                If (CurrentExamTest.TestLevel = ExamLevel.MidTerm And Not m_AnswerControl.IsCorrect) = False Then
                     CurrentExamTest.Questions.MoveToNext()
                 End If
             End If
@@ -492,7 +492,7 @@ Public Class fclsMain
             ' EndOfTest may have closed the form and set Exiting; nothing is displayed on a form
             ' being closed.
             If Not Exiting AndAlso Not CurrentExamTest.Completed Then
-                If (CurrentExamTest.TestLevel = ExamLevel.Test And Not m_AnswerControl.IsCorrect) = False Then
+                If (CurrentExamTest.TestLevel = ExamLevel.MidTerm And Not m_AnswerControl.IsCorrect) = False Then
                     ' CheckForSleep runs before DisplayQuestion. When it sends the form to the
                     ' tray, the next question is shown by ReturnFromSleep instead.
                     CheckForSleep()
@@ -628,7 +628,7 @@ Public Class fclsMain
             mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/sendusername") = "SMTP_USERNAME"
             mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/sendpassword") = "SMTP_PASSWORD"
             Try
-                SmtpMail.SmtpServer = "smtp.vendor.example"
+                SmtpMail.SmtpServer = ConfigurationSettings.AppSettings("SmtpServer")
                 SmtpMail.Send(mtoMail)
             Catch objException As System.Web.HttpException
                 MessageBox.Show("Problems with internet connection.  Report Card Not Sent!", StudyBuddyResources.Resources.AppName & " - Email Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -771,9 +771,9 @@ Public Class fclsMain
                 Select Case CurrentExamTest.TestLevel
                     Case ExamLevel.OpenBook
                         sEmailSubj &= "Open Book"
-                    Case ExamLevel.Test
+                    Case ExamLevel.MidTerm
                         sEmailSubj &= "Mid Term"
-                    Case ExamLevel.Final
+                    Case ExamLevel.Finals
                         sEmailSubj &= "Final"
                 End Select
                 sEmailSubj &= " exam for " & TestName & " '" & CurrentExamTest.Test.TestName & "'"
@@ -1204,9 +1204,9 @@ Public Class fclsMain
             Select Case CurrentExamTest.TestLevel
                 Case ExamLevel.OpenBook
                     sLevel = "Open Book"
-                Case ExamLevel.Test
+                Case ExamLevel.MidTerm
                     sLevel = "Mid-Term"
-                Case ExamLevel.Final
+                Case ExamLevel.Finals
                     sLevel = "Finals"
             End Select
 
@@ -1373,7 +1373,7 @@ Public Class fclsMain
                 bOnline = _isOnline
             Else
                 Try
-                    bOnline = WebValidator.IsValidAddress("https://www.vendor.example/WebService.asmx")
+                    bOnline = WebValidator.IsValidAddress(ConfigurationSettings.AppSettings("PurchaseURI"))
                 Catch objException As Exception
                     bOnline = False
                 End Try
