@@ -42,7 +42,7 @@ Public Class UpdaterTests
         Dim address As String = Nothing
         Dim http As Net.HttpListener = Serve("<updates><manifest id='bought'><file source='" & IO.Path.GetFileName(zip) & "'/></manifest></updates>", zip, asked, address)
         Dim frm As New StudyBuddyForm
-        Dim handle As IntPtr = frm.Handle
+        Dim handle As IntPtr = frm.Handle ' the updater calls the form through Invoke, which needs its window
         ' The updater reports the import in a message box on the form's thread: close it, keep its caption.
         Dim shown As String = Nothing
         Dim closer As New Timer With {.Interval = 100}
@@ -65,10 +65,8 @@ Public Class UpdaterTests
         Finally
             closer.Stop()
             http.Close()
-            frm.Dispose()
         End Try
         Assert.EndsWith("Test Update Complete", shown)
-        For Each tv As TestVer In TestVer.All : Console.WriteLine("DBG " & tv.Key.ToString & " " & tv.TestId.ToString & " " & tv.GetHashCode()) : Next
         Assert.Equal("Solar system", CType(Assert.Single(TestVer.All), TestVer).TestName)
         Assert.Equal(2, asked.Count)
         Assert.Contains("&Token=paid&New=True", asked(0))
