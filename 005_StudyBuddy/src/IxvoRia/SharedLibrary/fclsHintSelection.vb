@@ -86,19 +86,19 @@ Public Class fclsHintSelection
         End Set
     End Property
 
-    Private Sub lblTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTitle.Click
         Hide()
     End Sub
 
-    Private Sub lblTextHint1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblTextHint1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTextHint1.Click
         Hide()
     End Sub
 
-    Private Sub lblTextHint2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblTextHint2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTextHint2.Click
         Hide()
     End Sub
 
-    Private Sub lblTextHint3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblTextHint3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTextHint3.Click
         Hide()
     End Sub
 

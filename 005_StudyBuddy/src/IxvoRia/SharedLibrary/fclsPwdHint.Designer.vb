@@ -60,7 +60,6 @@ Partial Class fclsPwdHint
         '
         'btnOk
         '
-        Me.btnOk.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOk.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnOk.Location = New System.Drawing.Point(16, 152)
         Me.btnOk.Name = "btnOk"

@@ -36,8 +36,6 @@ Public Class fclsPwdHint
                 Me.Close()
             Else
                 MessageBox.Show(Me, "Your answer to the hint question was not correct", "Incorrect Answer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                ' btnOk has DialogResult.OK set in the designer, so a wrong answer would still
-                ' close the dialog as OK unless the result is reset to None here.
                 Me.DialogResult = DialogResult.None
                 tbAnswer.Focus()
                 tbAnswer.SelectAll()
