@@ -41,8 +41,9 @@ Public Class SoundClass
             If play And SoundOn Then
                 If File.Exists(filename) Then
                     ' The call is asynchronous, so it returns at once and does not block the UI
-                    ' thread.
-                    PlaySound(filename, 0, SND_ASYNC Or SND_FILENAME)
+                    ' thread. winmm is Windows only; elsewhere (Mono, where SoundPlayer spins with no
+                    ' sound device) nothing plays.
+                    If Environment.OSVersion.Platform = PlatformID.Win32NT Then PlaySound(filename, 0, SND_ASYNC Or SND_FILENAME)
                 End If
             End If
         Catch e As Exception

@@ -275,7 +275,7 @@ Public Class fclsMain
 
     Private Sub CreateCustomForm()
         Try
-            If BackgroundImage Is Nothing Then BackgroundImage = Image.FromFile(Application.StartupPath & "\Images\background.gif")
+            If BackgroundImage Is Nothing Then BackgroundImage = Image.FromFile(Application.StartupPath & "\Images\background.gif".Replace("\", DirectorySeparatorChar))
         Catch objException As Exception
             HandleError(objException, "Error")
         End Try
