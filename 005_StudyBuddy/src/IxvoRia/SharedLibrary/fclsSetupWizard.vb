@@ -152,15 +152,10 @@ Partial Public Class fclsSetupWizard
                     End If
                 Next
                 If student Is Nothing Then
-                    ' If every user is a teacher, the first user is taken as the student, so
-                    ' student and teacher can be the same account.
-                    If User.All.Count > 0 Then
-                        student = CType(User.All(0), User)
-                    Else
-                        student = User.NewUser("Student")
-                        student.SecurityCode = User.Security.Student
-                        student.FirstName = "Student"
-                    End If
+                    ' If every user is a teacher, a new student account is made.
+                    student = User.NewUser("Student")
+                    student.SecurityCode = User.Security.Student
+                    student.FirstName = "Student"
                 End If
             End If
         Catch ex As Exception
@@ -416,13 +411,14 @@ Partial Public Class fclsSetupWizard
     Private Sub WizardForm1_Next(ByVal sender As Object, ByVal e As UtilityLibrary.Wizards.WizardForm.EventNextArgs) Handles WizardForm1.Next
         Dim wp As WizardPageBase = CType(sender, WizardPageBase)
 
-        ' The Teacher and Student pages get only the email check here, not the non-blank check.
-        ' All other pages go through ValidateNonBlank.
+        ' The Teacher and Student pages get the email check first; every page whose checks pass
+        ' then goes through ValidateNonBlank.
         If wp.Equals(WizardPageStudent) Then
             WizardPageStudent_Next(sender, e)
         ElseIf wp.Equals(WizardPageTeacher) Then
             WizardPageTeacher_Next(sender, e)
-        ElseIf Not ValidateNonBlank(e.CurrentPage) Then
+        End If
+        If e.Step <> 0 AndAlso Not ValidateNonBlank(e.CurrentPage) Then
             ' A step of 0 keeps the wizard on the current page.
             e.Step = 0
         End If
