@@ -584,7 +584,7 @@ Public Class ModuleVer
 
     Public ReadOnly Property IsDefImageFlash() As Boolean
         Get
-            Return MMFile.IsFlash(Me.Picture)
+            Return MMFile.IsFlash(Me.DefaultImageFileName)
         End Get
     End Property
 

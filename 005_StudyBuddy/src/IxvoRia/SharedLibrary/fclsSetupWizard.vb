@@ -291,6 +291,8 @@ Partial Public Class fclsSetupWizard
                     Me.txtAsk.Text = CStr(.NumberToAsk)
                     Me.txtSleep.Text = CStr(.Delay)
                     Me.chkCombineModules.Checked = .CombineModules
+                    Me.chkEmailModule.Checked = .EmailModule
+                    Me.chkEmailTest.Checked = .EmailTest
                     Me.txtOpenBook.Text = CStr(.OpenBookGoal)
                     Me.txtMidTerm.Text = CStr(.MidTermGoal)
                     Me.txtFinals.Text = CStr(.FinalsGoal)
@@ -313,6 +315,8 @@ Partial Public Class fclsSetupWizard
                     .NumberToAsk = CInt(Me.txtAsk.Text)
                     .Delay = CLng(Me.txtSleep.Text)
                     .CombineModules = Me.chkCombineModules.Checked
+                    .EmailModule = Me.chkEmailModule.Checked
+                    .EmailTest = Me.chkEmailTest.Checked
                     .OpenBookGoal = CDec(Me.txtOpenBook.Text)
                     .MidTermGoal = CDec(Me.txtMidTerm.Text)
                     .FinalsGoal = CDec(Me.txtFinals.Text)

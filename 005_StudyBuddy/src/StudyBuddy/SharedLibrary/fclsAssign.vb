@@ -195,6 +195,7 @@ Public Class fclsAssign
                 pnlNoTest.Visible = False
             Else
                 pnlNoTest.Visible = True
+                pnlNoTest.BringToFront()
                 Dim Modules As ModuleVerList = ModuleVer.All
                 ' The message depends on whether any modules exist. With none, the student is told
                 ' to create modules first.
@@ -727,6 +728,20 @@ Public Class fclsAssign
     Private Sub btnDone_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDone.Click
         ' Pressing Enter also ends up here, because btnDone is the form's AcceptButton.
         If ValAll() Then Close()
+    End Sub
+
+    'Opens the Download, then rebinds the Tests it may have added.
+    Private Sub cmdImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdImport.Click
+        Dim frmImport As New fclsImport
+        frmImport.ShowDialog()
+        Call BindTestCombo()
+    End Sub
+
+    'Opens the Test Screen, then rebinds the Tests it may have added.
+    Private Sub btnTestScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTestScreen.Click
+        Dim frmBuilder As New fclsBuilder
+        frmBuilder.ShowDialog()
+        Call BindTestCombo()
     End Sub
 
     '**************************************************************

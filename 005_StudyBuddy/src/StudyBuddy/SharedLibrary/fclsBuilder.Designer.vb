@@ -205,7 +205,6 @@ Partial Class fclsBuilder
         Me.mnuTest.Index = 1
         Me.mnuTest.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuTestCreator})
         Me.mnuTest.Text = "&Test"
-        Me.mnuTest.Visible = False
         '
         'mnuTestCreator
         '

@@ -73,9 +73,9 @@ Public Class fclsModules
             If currentModule.Picture.Length > 0 Then
                 DisplayPicture()
             End If
-            cboOrganization.DataSource = Organization.All
             cboOrganization.DisplayMember = "Name"
             cboOrganization.ValueMember = "Id"
+            cboOrganization.DataSource = Organization.All
             ' DisplayMember and ValueMember are set before SelectedValue, so the match is made on
             ' Id.
             cboOrganization.SelectedValue = currentModule.OrganizationId

@@ -110,6 +110,11 @@ Public Class fclsTestBuilder
         End Try
     End Sub
 
+    ' Load comes before the form counts as loaded, so the selected test's fields are filled here.
+    Private Sub TestBuilder_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        cboTest_SelectedIndexChanged(cboTest, e)
+    End Sub
+
     Public Sub LoadTables()
         Try
 
@@ -785,7 +790,7 @@ Public Class fclsTestBuilder
                         Try
                             fStream = New FileStream(strExportName, FileMode.Open, FileAccess.Read, FileShare.Read)
                             Do
-                                bytesRead = fStream.Read(byteBuffer, 0, CInt(ChunkSize))
+                                bytesRead = fStream.Read(byteBuffer, 0, byteBuffer.Length)
 
                                 If bytesRead > 0 Then
                                     ' The file name returned by each call is passed into the next
@@ -793,6 +798,7 @@ Public Class fclsTestBuilder
                                     ' 10000 byte export with 4096 byte chunks reads 4096, 4096 and
                                     ' 1808 bytes, makes three UploadFile calls, and then stops
                                     ' when the next read returns 0.
+                                    If bytesRead < byteBuffer.Length Then ReDim Preserve byteBuffer(bytesRead - 1)
                                     prevfilename = objWS.UploadFile(prevfilename, byteBuffer, first)
                                 End If
 

@@ -383,6 +383,8 @@ Public Class fclsUsersForm
         cboUsers.SelectedIndex = 0
         usr.Delete()
         BindUserCombo()
+        ' Mono leaves no selection when the deleted user is not found again; take the first user.
+        cboUsers.SelectedIndex = 0
         cboUsers.EndUpdate()
         IsUpdateOk = True
         UpdateControls()

@@ -23,6 +23,8 @@ Public Class fclsViewPicture
             Me.Text = AppName & " - Picture"
             ' Load reads the file into memory, so the file stays free to be replaced.
             picPicture.Load(m_sPath)
+            ' Mono leaves a picture box blank when a full-colour image fills it exactly; a border keeps it drawn.
+            picPicture.BorderStyle = BorderStyle.FixedSingle
             Dim rcScreen As Rectangle = Screen.PrimaryScreen.WorkingArea
             Me.ClientSize = New Size(Math.Min(picPicture.Width, rcScreen.Width - 32), Math.Min(picPicture.Height, rcScreen.Height - 64))
         Catch ex As Exception
