@@ -136,4 +136,17 @@ Public Class BusinessLogicTests
         Assert.Throws(Of VerifyException)(Function() t.Export(ExportDir))
     End Sub
 
+    <Fact>
+    Public Sub NewVersionKeepsTheUnitsTopics()
+        Fresh(AddressOf NewVersionOfUnit)
+    End Sub
+
+    ' As after an upload from the Teacher's Assistant: the new version, read back, holds the topic.
+    Private Shared Sub NewVersionOfUnit()
+        Dim t As TestVer = NewUnit(2)
+        t.NewVersion()
+        Dim mdl As ModuleVer = Assert.Single(New TestVer(t.Key).Modules)
+        Assert.Equal(2, mdl.Questions.Count)
+    End Sub
+
 End Class

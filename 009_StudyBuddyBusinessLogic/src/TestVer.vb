@@ -930,6 +930,12 @@ Public Class TestVer
         ' The increment is taken from the test's current version rather than this one, so the
         ' new number is above every existing version.
         Ver = Test.CurrentTestVersion.GetIncrement()
+        ' The list's rows still carry the old versions, so each module is added again to get a
+        ' row under the new key; the old version keeps its rows.
+        For Each m In New ArrayList(Modules)
+            Modules.RemoveObject(m)
+            Modules.Add(m)
+        Next
         Save()
         Test.CurrentTestVersion = Ver
         Test.Save()
