@@ -43,7 +43,7 @@ Public Class MultipleChoiceOut
         Return list
     End Function
 
-    Private Sub Choice_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Protected Sub Choice_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         If CType(sender, RadioButton).Checked Then
             CurrentAnswer = CType(sender, RadioButton).Tag
             NoAnswer = False

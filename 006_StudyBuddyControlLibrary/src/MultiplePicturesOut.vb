@@ -3,17 +3,13 @@
 ''' its answers. The chosen answer becomes the current one.
 ''' </summary>
 Public Class MultiplePicturesOut
-    Inherits AnswerControlOut
-
-    Public Overrides Sub ClearAnswers()
-        Controls.Clear()
-    End Sub
+    Inherits MultipleChoiceOut
 
     Public Overrides Sub DisplayAnswers()
         ClearAnswers()
         NoAnswer = True
         Dim i As Integer = 0
-        For Each ans As Answer In MultipleChoiceOut.Choices(Question)
+        For Each ans As Answer In Choices(Question)
             Dim rdo As New RadioButton
             rdo.Appearance = Appearance.Button
             rdo.TextImageRelation = TextImageRelation.ImageAboveText
@@ -29,27 +25,5 @@ Public Class MultiplePicturesOut
             i += 1
         Next
     End Sub
-
-    Private Sub Choice_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
-        If CType(sender, RadioButton).Checked Then
-            CurrentAnswer = CType(sender, RadioButton).Tag
-            NoAnswer = False
-        End If
-    End Sub
-
-    Public Overrides ReadOnly Property IsCorrect() As Boolean
-        Get
-            Return Not NoAnswer AndAlso CurrentAnswer.CorrectAnswer
-        End Get
-    End Property
-
-    Public Overrides ReadOnly Property CorrectAnswer() As String
-        Get
-            For Each ans As Answer In AnswerList
-                If ans.CorrectAnswer Then Return ans.Answer
-            Next
-            Return ""
-        End Get
-    End Property
 
 End Class
