@@ -4,24 +4,28 @@
 ' score shown and the exam as saved, before the card's Exit starts the unit over.
 Public Class MainProgramTests
 
-    Private Shared Seen As New List(Of String)
+    Friend Shared Seen As New List(Of String)
     Private Shared Score As String
     Private Shared Saved As String
+    ' The button the closer clicks on the unit's report card; with none, or hidden, it closes the
+    ' card (Exit).
+    Friend Shared Choice As String
 
-    Private Shared Function Find(ByVal c As Control, ByVal name As String) As Control
+    Friend Shared Function Find(ByVal c As Control, ByVal name As String) As Control
         Return c.Controls.Find(name, True)(0)
     End Function
 
     ' Label clicks: a label has no PerformClick.
-    Private Shared Sub Click(ByVal c As Control)
+    Friend Shared Sub Click(ByVal c As Control)
         c.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    Private Shared Sub StartCloser()
+    Friend Shared Function StartCloser() As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, AddressOf Closer
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     Private Shared Sub Closer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In New ArrayList(Application.OpenForms)
@@ -32,7 +36,11 @@ Public Class MainProgramTests
                 Dim exam As ExamTest = ExamTest.GetExam(User.CurrentUser.AssignedTest.Exam.Key)
                 Saved = String.Format("answered {0}, points {1}, score {2}", exam.Answered, exam.Points, exam.Score)
             End If
-            f.Close()
+            If TypeOf f Is fclsReportTest AndAlso Choice IsNot Nothing AndAlso Find(f, Choice).Visible Then
+                CType(Find(f, Choice), Button).PerformClick()
+            Else
+                f.Close()
+            End If
         Next
     End Sub
 
@@ -41,23 +49,15 @@ Public Class MainProgramTests
     ' mailbox folder as arg, the topic's report card is mailed and the body waits for it there.
     Private Shared Sub TakeUnit()
         Dim box As String = AppDomain.CurrentDomain.GetData("arg")
-        Assert.Empty(User.All)
-        Dim teacher As User = User.NewUser("teacher")
-        teacher.SecurityCode = User.Security.Teacher
-        teacher.EMail = "teacher@example.org"
-        Dim student As User = User.NewUser("student")
-        student.Assign(BusinessLogicTests.NewUnit(2), teacher)
-        student.AssignedTest.Delay = 0
+        Dim student As User = NewStudent(2)
         student.AssignedTest.EmailModule = box IsNot Nothing
         student.AssignedTest.EmailTest = False
         Assert.True(User.Login(student, student.Password))
         StartCloser()
         Dim main As New fclsMain
         main.Show()
-        For Each answer As String In {"right 1", "wrong 2"}
-            Dim choices As MultipleChoiceOut = main.Controls.OfType(Of MultipleChoiceOut)().First()
-            choices.Controls.OfType(Of RadioButton)().First(Function(r) r.Text = answer).Checked = True
-            Click(Find(main, "lblSubmit"))
+        For Each text As String In {"right 1", "wrong 2"}
+            Answer(main, text)
         Next
         Assert.True(main.IsDisposed)
         For i As Integer = 1 To 100
@@ -65,6 +65,26 @@ Public Class MainProgramTests
             Threading.Thread.Sleep(100)
         Next
         AppDomain.CurrentDomain.SetData("result", String.Join(" ", Seen))
+    End Sub
+
+    ' Teacher 1 (teacher@example.org) assigns a unit of the given number of questions, with no
+    ' sleeping, to a new student.
+    Friend Shared Function NewStudent(ByVal questions As Integer) As User
+        Assert.Empty(User.All)
+        Dim teacher As User = User.NewUser("teacher")
+        teacher.SecurityCode = User.Security.Teacher
+        teacher.EMail = "teacher@example.org"
+        Dim student As User = User.NewUser("student")
+        student.Assign(BusinessLogicTests.NewUnit(questions), teacher)
+        student.AssignedTest.Delay = 0
+        Return student
+    End Function
+
+    ' Picks the answer with this text on the question shown and submits it.
+    Friend Shared Sub Answer(ByVal main As fclsMain, ByVal text As String)
+        Dim choices As MultipleChoiceOut = main.Controls.OfType(Of MultipleChoiceOut)().First()
+        choices.Controls.OfType(Of RadioButton)().First(Function(r) r.Text = text).Checked = True
+        Click(Find(main, "lblSubmit"))
     End Sub
 
     <Fact>

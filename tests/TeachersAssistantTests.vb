@@ -9,11 +9,11 @@ Public Class TeachersAssistantTests
     Private Shared Worked As New List(Of Form)
     Private Shared Waits As Integer
 
-    Private Shared Function Find(ByVal f As Control, ByVal name As String) As Control
+    Friend Shared Function Find(ByVal f As Control, ByVal name As String) As Control
         Return f.Controls.Find(name, True)(0)
     End Function
 
-    Private Shared Sub Click(ByVal f As Control, ByVal name As String)
+    Friend Shared Sub Click(ByVal f As Control, ByVal name As String)
         CType(Find(f, name), Button).PerformClick()
     End Sub
 
@@ -30,7 +30,7 @@ Public Class TeachersAssistantTests
     End Sub
 
     ' Clicks a shown menu item by its path of captions, such as "Topic/Create".
-    Private Shared Sub MenuClick(ByVal f As Form, ByVal path As String)
+    Friend Shared Sub MenuClick(ByVal f As Form, ByVal path As String)
         Dim item As MenuItem = Nothing
         Dim items As Menu.MenuItemCollection = f.Menu.MenuItems
         For Each caption As String In path.Split("/"c)
@@ -40,7 +40,7 @@ Public Class TeachersAssistantTests
         item.PerformClick()
     End Sub
 
-    Private Shared Function Opened(Of T As Form)() As T
+    Friend Shared Function Opened(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
@@ -147,17 +147,10 @@ Public Class TeachersAssistantTests
         BusinessLogicTests.Fresh(AddressOf AddAndAssign)
     End Sub
 
-    ' The teacher, user 1, is in the user file as the setup wizard leaves it. User 1 can't be deleted;
-    ' after a delete the first user is shown. The assignment is read back from the user file.
+    ' User 1 can't be deleted; after a delete the first user is shown. The assignment is read back
+    ' from the user file.
     Private Shared Sub AddAndAssign()
-        Dim teachers As New ClientTableUser()
-        Dim teacher As ClientDbUsers._TableRow = teachers.UserDataSet._Table.NewRow()
-        teacher.UserId = -1
-        teacher.UserName = "teacher"
-        teacher.UserPassword = "secret"
-        teacher.SecurityCode = User.Security.Teacher
-        teachers.UserDataSet._Table.Rows.Add(teacher)
-        teachers.Update()
+        AddTeacher()
         Dim unit As TestVer = BusinessLogicTests.NewUnit(1)
         Dim main As fclsAssistant = Assistant()
         Click(main, "btnUsers")
@@ -179,6 +172,18 @@ Public Class TeachersAssistantTests
         Dim row As ClientDbTestAssign._TableRow = Assert.Single(New ClientTableTestAssign(amy.Id).TestAssignDataSet._Table.Rows)
         Assert.Equal(unit.Key.TestId, row.TestId)
         Assert.Equal(1, row.TeacherId)
+    End Sub
+
+    ' The teacher "teacher" (password "secret"), user 1, in the user file as the setup wizard leaves it.
+    Friend Shared Sub AddTeacher()
+        Dim teachers As New ClientTableUser()
+        Dim teacher As ClientDbUsers._TableRow = teachers.UserDataSet._Table.NewRow()
+        teacher.UserId = -1
+        teacher.UserName = "teacher"
+        teacher.UserPassword = "secret"
+        teacher.SecurityCode = User.Security.Teacher
+        teachers.UserDataSet._Table.Rows.Add(teacher)
+        teachers.Update()
     End Sub
 
 End Class

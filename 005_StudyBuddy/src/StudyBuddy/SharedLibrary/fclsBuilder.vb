@@ -343,7 +343,8 @@ Public Class fclsBuilder
 
     Private Sub txtQuestion_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtQuestion.Validating
         Try
-            If txtQuestion.Text.Trim.Length = 0 Then
+            ' Only a shown question is checked: Mono's Close validates every control, hidden ones too.
+            If txtQuestion.Visible AndAlso txtQuestion.Text.Trim.Length = 0 Then
                 MessageBox.Show("The question cannot be left blank.", "Teachers Assistant", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtQuestion.Focus()
                 ' Cancelling keeps focus in the box, so a question can never be left blank.

@@ -1061,7 +1061,7 @@ Public Class fclsMain
                 If m_iRemainingToDelayBuy >= CurrentExamModule.Remaining Then
                     lblSleepStatus.Text = ""
                 Else
-                    lblSleepStatus.Text = m_iRemainingToDelay.ToString & " questions remain until sleep for " & TestAssignment.Delay.ToString & " minute(s)"
+                    lblSleepStatus.Text = m_iRemainingToDelayBuy.ToString & " questions remain until sleep for " & m_iTimeDelayBuy.ToString & " minute(s)"
                 End If
             Else
                 If TestAssignment.Delay > 0 Then
