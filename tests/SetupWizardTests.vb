@@ -55,6 +55,9 @@ Public Class SetupWizardTests
         Press(wiz, "&Next >")
         Press(wiz, "&Next >")
         Fill(wiz, "txtAsk", "3", "txtOpenBook", "70")
+        ' Back to the unit page and on again without a change keeps these settings.
+        Press(wiz, "< &Back")
+        Press(wiz, "&Next >")
         Press(wiz, "&Next >")
         Press(wiz, "&Finish")
         Assert.Equal(DialogResult.OK, wiz.DialogResult)
@@ -70,6 +73,34 @@ Public Class SetupWizardTests
         Assert.Equal(unit.Key.TestId, a.TestKey.TestId)
         Assert.Equal({1, 3}, {a.TeacherId, a.NumberToAsk})
         Assert.Equal(70D, a.OpenBookGoal)
+    End Sub
+
+    <Fact>
+    Public Sub SecondRunKeepsTheAssignedUnitAndItsSettings()
+        Dim zip As String = BusinessLogicTests.Fresh(AddressOf BusinessLogicTests.ExportUnit)
+        BusinessLogicTests.Fresh(AddressOf RunTwice, zip)
+    End Sub
+
+    ' After a finished first run, the wizard starts again (in a domain of its own, as a new process
+    ' would) and goes through every page with Next.
+    Private Shared Sub RunTwice()
+        RunThrough()
+        Dim d As AppDomain = AppDomain.CreateDomain("second", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        d.DoCallBack(AddressOf SecondRun)
+        ' The unit page shows the one unit selected; the assignment keeps its batch of 3; no error.
+        Assert.Equal("0 3 ", d.GetData("result"))
+        AppDomain.Unload(d)
+    End Sub
+
+    Private Shared Sub SecondRun()
+        Dim wiz As fclsSetupWizard = Open()
+        Press(wiz, "&Next >")
+        Press(wiz, "&Next >")
+        Dim unit As Integer = CType(wiz.Controls.Find("cboTests", True)(0), ComboBox).SelectedIndex
+        Press(wiz, "&Next >")
+        Press(wiz, "&Next >")
+        Press(wiz, "&Finish")
+        AppDomain.CurrentDomain.SetData("result", unit & " " & AssignTest.GetAssignment(2).NumberToAsk & " " & String.Join(" ", Captions))
     End Sub
 
     <Fact>

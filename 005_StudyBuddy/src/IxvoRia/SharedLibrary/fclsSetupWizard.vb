@@ -224,7 +224,9 @@ Partial Public Class fclsSetupWizard
     Private Sub WizardPageTest_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles WizardPageTest.Enter
         If Not Assignment Is Nothing Then
             ' Restores the previous choice. The change event then reloads the module list for it.
-            Me.cboTests.SelectedItem = Assignment.AssignedTest
+            For Each tv As TestVer In TestVer.Current
+                If tv.Key.Equals(Assignment.AssignedTest.Key) Then Me.cboTests.SelectedItem = tv
+            Next
         End If
     End Sub
 
@@ -249,10 +251,10 @@ Partial Public Class fclsSetupWizard
         Me.Cursor = Cursors.WaitCursor
         Try
             Dim tv As TestVer = CType(Me.cboTests.SelectedItem, TestVer)
-            ' The test is replaced only when the selection is a different object, so revisiting
+            ' The test is replaced only when the selection has a different key, so revisiting
             ' this page without changing it keeps the parameters edited on the next page. Picking
             ' another test resets them all to the defaults below.
-            If Assignment Is Nothing OrElse Assignment.AssignedTest IsNot tv Then
+            If Assignment Is Nothing OrElse Not Assignment.AssignedTest.Key.Equals(tv.Key) Then
                 'reassign the test
                 student.Assign(tv, teacher)
 
