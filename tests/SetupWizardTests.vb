@@ -53,6 +53,7 @@ Public Class SetupWizardTests
         Press(wiz, "&Next >")
         Fill(wiz, "tbStudentUserName", "tim", "tbStudentPassword", "web", "tbStudentEmail", "tim@example.com")
         Press(wiz, "&Next >")
+        CType(wiz.Controls.Find("chkEmailTest", True)(0), CheckBox).Checked = True
         Press(wiz, "&Next >")
         Fill(wiz, "txtAsk", "3", "txtOpenBook", "70")
         ' Back to the unit page and on again without a change keeps these settings.
@@ -73,6 +74,7 @@ Public Class SetupWizardTests
         Assert.Equal(unit.Key.TestId, a.TestKey.TestId)
         Assert.Equal({1, 3}, {a.TeacherId, a.NumberToAsk})
         Assert.Equal(70D, a.OpenBookGoal)
+        Assert.Equal({False, True}, {a.EmailModule, a.EmailTest})
     End Sub
 
     <Fact>
@@ -87,8 +89,9 @@ Public Class SetupWizardTests
         RunThrough()
         Dim d As AppDomain = AppDomain.CreateDomain("second", Nothing, AppDomain.CurrentDomain.SetupInformation)
         d.DoCallBack(AddressOf SecondRun)
-        ' The unit page shows the one unit selected; the assignment keeps its batch of 3; no error.
-        Assert.Equal("0 3 ", d.GetData("result"))
+        ' The unit page shows the one unit selected; the assignment keeps its batch of 3 and its
+        ' ticked e-mail box; no error.
+        Assert.Equal("0 3 True ", d.GetData("result"))
         AppDomain.Unload(d)
     End Sub
 
@@ -100,7 +103,8 @@ Public Class SetupWizardTests
         Press(wiz, "&Next >")
         Press(wiz, "&Next >")
         Press(wiz, "&Finish")
-        AppDomain.CurrentDomain.SetData("result", unit & " " & AssignTest.GetAssignment(2).NumberToAsk & " " & String.Join(" ", Captions))
+        Dim a As AssignTest = AssignTest.GetAssignment(2)
+        AppDomain.CurrentDomain.SetData("result", unit & " " & a.NumberToAsk & " " & a.EmailTest & " " & String.Join(" ", Captions))
     End Sub
 
     <Fact>

@@ -227,6 +227,8 @@ Partial Public Class fclsSetupWizard
             For Each tv As TestVer In TestVer.Current
                 If tv.Key.Equals(Assignment.AssignedTest.Key) Then Me.cboTests.SelectedItem = tv
             Next
+            Me.chkEmailModule.Checked = Assignment.EmailModule
+            Me.chkEmailTest.Checked = Assignment.EmailTest
         End If
     End Sub
 
@@ -273,6 +275,8 @@ Partial Public Class fclsSetupWizard
                     .FinalsGoal = 95D
                 End With
             End If
+            Assignment.EmailModule = Me.chkEmailModule.Checked
+            Assignment.EmailTest = Me.chkEmailTest.Checked
         Catch ex As Exception
             HandleError(ex, "Error")
         Finally
@@ -293,8 +297,6 @@ Partial Public Class fclsSetupWizard
                     Me.txtAsk.Text = CStr(.NumberToAsk)
                     Me.txtSleep.Text = CStr(.Delay)
                     Me.chkCombineModules.Checked = .CombineModules
-                    Me.chkEmailModule.Checked = .EmailModule
-                    Me.chkEmailTest.Checked = .EmailTest
                     Me.txtOpenBook.Text = CStr(.OpenBookGoal)
                     Me.txtMidTerm.Text = CStr(.MidTermGoal)
                     Me.txtFinals.Text = CStr(.FinalsGoal)
@@ -317,8 +319,6 @@ Partial Public Class fclsSetupWizard
                     .NumberToAsk = CInt(Me.txtAsk.Text)
                     .Delay = CLng(Me.txtSleep.Text)
                     .CombineModules = Me.chkCombineModules.Checked
-                    .EmailModule = Me.chkEmailModule.Checked
-                    .EmailTest = Me.chkEmailTest.Checked
                     .OpenBookGoal = CDec(Me.txtOpenBook.Text)
                     .MidTermGoal = CDec(Me.txtMidTerm.Text)
                     .FinalsGoal = CDec(Me.txtFinals.Text)
