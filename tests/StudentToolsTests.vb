@@ -93,17 +93,17 @@ Public Class StudentToolsTests
         BusinessLogicTests.Fresh(AddressOf BuyTime)
     End Sub
 
-    ' The assignment asks 1 question and sleeps 10 minutes; the student buys 2 questions for 20
-    ' minutes, sleeps after those 2, and wakes to the assignment's batch again.
+    ' The assignment asks 1 question and sleeps 35 minutes; the student buys 2 questions for 1 hour,
+    ' 10 minutes, sleeps 70 minutes after those 2, and wakes to the assignment's batch again.
     Private Shared Sub BuyTime()
-        Topic(3, 1, 10)
+        Topic(3, 1, 35)
         Dim main As fclsMain = Open()
         Closer.Stop()
         Dim buyer As New Timer With {.Interval = 100}
         AddHandler buyer.Tick, Sub()
                                    For Each f As fclsBuyTime In Application.OpenForms.OfType(Of fclsBuyTime)().Where(Function(x) x.Visible).ToList()
                                        Dim times As ListBox = MainProgramTests.Find(f, "lboTimes")
-                                       times.SelectedIndex = times.Items.IndexOf("2 questions - 20 minutes")
+                                       times.SelectedIndex = times.Items.IndexOf("2 questions - 1 hour, 10 minutes")
                                        MainProgramTests.Click(times)
                                        CType(MainProgramTests.Find(f, "btnBuy"), Button).PerformClick()
                                    Next
@@ -112,16 +112,16 @@ Public Class StudentToolsTests
         MainProgramTests.Click(MainProgramTests.Find(main, "lblBuyTime"))
         buyer.Stop()
         Dim status As Control = MainProgramTests.Find(main, "lblSleepStatus")
-        Assert.Equal("2 questions remain until sleep for 20 minute(s)", status.Text)
+        Assert.Equal("2 questions remain until sleep for 70 minute(s)", status.Text)
         MainProgramTests.Answer(main, "right 1")
         Assert.True(main.Visible)
         MainProgramTests.Answer(main, "right 2")
         Assert.False(main.Visible)
-        Assert.Equal(20 * 60 * 1000, TimerOf(main, "tmrDelay").Interval)
+        Assert.Equal(70 * 60 * 1000, TimerOf(main, "tmrDelay").Interval)
         Assert.Equal(2, ExamTest.GetExam(User.CurrentUser.AssignedTest.Exam.Key).Answered)
         Fire(TimerOf(main, "tmrDelay"))
         Assert.True(main.Visible)
-        Assert.Equal("1 questions remain until sleep for 10 minute(s)", status.Text)
+        Assert.Equal("1 questions remain until sleep for 35 minute(s)", status.Text)
         main.Close()
     End Sub
 

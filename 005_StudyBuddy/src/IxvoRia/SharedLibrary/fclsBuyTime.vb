@@ -137,11 +137,13 @@ Namespace IxvoRia.SharedLibrary
 			Try
 				If Me.lboTimes.SelectedIndex > -1 Then
 					Dim selecteditem As String = CStr(Me.lboTimes.SelectedItem)
-					' Parsing depends on the exact row text built in cmdRedisplay_Click: pieces(0)
-					' is the question count, pieces(3) the first number of the time text.
+					' Parsing depends on the row text of cmdRedisplay_Click and HourMinute: pieces(0) is the
+					' question count, pieces(3) the hours (pieces(5) any minutes after them) or the minutes.
 					Dim pieces() As String = selecteditem.Split(" "c)
 					Me.m_iNewNumberToAsk = CInt(pieces(0))
 					Me.m_iNewSleepFor = CInt(pieces(3))
+					If pieces(4).StartsWith("hour") Then Me.m_iNewSleepFor *= 60
+					If pieces.Length > 5 Then Me.m_iNewSleepFor += CInt(pieces(5))
 				End If
 			Catch err As Exception
 				HandleError(err, "Error")
