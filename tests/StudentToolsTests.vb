@@ -35,8 +35,8 @@ Public Class StudentToolsTests
         BusinessLogicTests.Fresh(AddressOf PictureAndWord)
     End Sub
 
-    ' A spelling question with a picture and a Flash sound (the builder takes .swf sounds), both
-    ' copied into the topic as the builder copies them.
+    ' A spelling question with a Flash sound (the builder takes .swf sounds) and no picture of its
+    ' own, in a topic with a default picture; both copied into the topic as the builders copy them.
     Private Shared Sub PictureAndWord()
         Dim mdl As ModuleVer = Topic(1, 1, 0)
         Dim pic As String = IO.Path.Combine(IO.Path.GetTempPath(), "saturn.bmp")
@@ -45,10 +45,9 @@ Public Class StudentToolsTests
             bmp.Save(pic, Imaging.ImageFormat.Bmp)
         End Using
         IO.File.WriteAllText(word, "")
-        mdl.CopyFile(pic, ModuleVer.ImagePath)
+        mdl.SetDefaultPictureFile(pic)
         mdl.CopyFile(word, ModuleVer.AudioPath)
         mdl.Questions(0).Type = Question.QuestionType.Spelling
-        mdl.Questions(0).PictureFile = "saturn.bmp"
         mdl.Questions(0).AudioFile = "saturn.swf"
         mdl.Save()
         Dim main As fclsMain = Open()

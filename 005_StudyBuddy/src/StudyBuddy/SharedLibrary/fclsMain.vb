@@ -960,10 +960,10 @@ Public Class fclsMain
             picQuestion.Visible = False
             flash.Visible = False
 
-            If MMFile.IsFlash(CurrentModule.GetImageFilePath(CurrentQuestion.PictureFile)) Then
+            If MMFile.IsFlash(sPictureFile) Then
                 flash.Visible = True
                 flash.LoadMovie(0, sPictureFile)
-            ElseIf MMFile.IsBitmap(CurrentModule.GetImageFilePath(CurrentQuestion.PictureFile)) Then
+            ElseIf MMFile.IsBitmap(sPictureFile) Then
                 Dim imgPicture As Image = Image.FromFile(sPictureFile)
                 Dim iHeight, iWidth, iX, iY As Integer
                 ' Fits the picture into the 178x178 box at (62,193), keeping its shape and
@@ -1219,7 +1219,7 @@ Public Class fclsMain
 
     Private Sub picQuestion_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picQuestion.MouseUp
         Try
-            Dim img As Image = Image.FromFile(CurrentModule.GetImageFilePath(CurrentQuestion.PictureFile))
+            Dim img As Image = picQuestion.Image
             Dim frmImage As New fclsPicture(img)
             frmImage.ShowDialog()
             frmImage = Nothing
