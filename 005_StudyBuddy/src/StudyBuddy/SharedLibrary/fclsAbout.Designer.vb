@@ -86,6 +86,7 @@ Partial Class fclsAbout
         Me.lblCredits.Size = New System.Drawing.Size(400, 16)
         Me.lblCredits.TabIndex = 5
         Me.lblCredits.Text = "BetaTesterCredits"
+        Me.lblCredits.UseMnemonic = False
         '
         'btnOk
         '
