@@ -117,14 +117,19 @@ Public Class TeachersAssistantTests
         BusinessLogicTests.Fresh(AddressOf BuildAndVerify)
     End Sub
 
-    ' The topic is made in the builder's first category, the one the unit creator lists first.
-    Private Shared Sub BuildAndVerify()
-        Dim main As fclsAssistant = Assistant()
-        Click(main, "btnBuilder")
+    ' The builder with a new topic, Planets, made in its first category (the one the unit creator
+    ' lists first), and the topic's new question shown.
+    Private Shared Function BuilderWithQuestion() As fclsBuilder
+        Click(Assistant(), "btnBuilder")
         Dim builder As fclsBuilder = Opened(Of fclsBuilder)()
         MenuClick(builder, "Topic/Create")
         CType(Find(builder, "lboModule"), ListBox).SelectedIndex = 0
         MenuClick(builder, "Question/Add")
+        Return builder
+    End Function
+
+    Private Shared Sub BuildAndVerify()
+        Dim builder As fclsBuilder = BuilderWithQuestion()
         Find(builder, "txtAnswer").Text = "Jupiter"
         CType(Find(builder, "chkCorrect"), CheckBox).Checked = True
         Click(builder, "btnAdd")
@@ -140,6 +145,23 @@ Public Class TeachersAssistantTests
         Assert.Equal("Planets", mdl.Name)
         Assert.Equal({"Jupiter", "Mars"}, mdl.Questions(0).Answers.Cast(Of Answer)().Select(Function(a) a.Answer))
         Assert.True(unit.Verify(New VerifyFailureList))
+    End Sub
+
+    <Fact>
+    Public Sub AnswerBoxStaysWhenTheQuestionTextIsLeft()
+        BusinessLogicTests.Fresh(AddressOf EditQuestionThenAnswer)
+    End Sub
+
+    ' Leaving the question text for the answer box, the user's click into it, rebinds the question.
+    Private Shared Sub EditQuestionThenAnswer()
+        Dim builder As fclsBuilder = BuilderWithQuestion()
+        Dim answer As Control = Find(builder, "txtAnswer")
+        Enter(builder, "txtQuestion", "Biggest planet?")
+        Assert.Same(answer, Find(builder, "txtAnswer"))
+        answer.Text = "Jupiter"
+        Dim q As Question = CType(Find(builder, "lboQuestion"), ListBox).SelectedItem
+        Assert.Equal("Biggest planet?", q.Question)
+        Assert.Equal("Jupiter", CType(q.Answers(0), Answer).Answer)
     End Sub
 
     <Fact>

@@ -41,7 +41,7 @@ Public Class AnswerControlIn
     End Property
 
     ''' <summary>
-    ''' Setting a question makes its first answer the current one and rebuilds the child control.
+    ''' Setting a question makes its first answer the current one and updates the child control.
     ''' </summary>
     Public Property Question() As BusinessLogic.Question
         Get
@@ -83,9 +83,15 @@ Public Class AnswerControlIn
     End Property
 
     ''' <summary>
-    ''' Replaces the child control with the one for the current question and shows its answers.
+    ''' Replaces the child control with the one for the current question and shows its answers. A
+    ''' child of the same kind is kept, as the user may be clicking into it while the question is
+    ''' rebound.
     ''' </summary>
     Public Sub UpdateControl()
+        If Not m_answerCtrl Is Nothing AndAlso (TypeOf m_answerCtrl Is AnswerListIn) = (Not m_question Is Nothing) Then
+            DisplayAnswers()
+            Exit Sub
+        End If
         Dim ctrl As BaseAnswerControlIn
         If m_question Is Nothing Then
             ctrl = New BlankIn(Me)
