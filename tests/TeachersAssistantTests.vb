@@ -90,8 +90,13 @@ Public Class TeachersAssistantTests
         Next
     End Sub
 
-    ' Posted, so that the timer goes on ticking while the clicks' dialogs are open.
+    ' Posted, so that the timer goes on ticking while the clicks' dialogs are open. A new topic is
+    ' filled in as Planets; Planets, opened again, is deleted.
     Private Shared Sub FillTopic(ByVal f As Form)
+        If Find(f, "txtModuleName").Text = "Planets" Then
+            Click(f, "btnDelete")
+            Return
+        End If
         Enter(f, "txtModuleName", "Planets")
         Click(f, "btnLoadDefaultPicture")
         Click(f, "btnDone")
@@ -162,6 +167,23 @@ Public Class TeachersAssistantTests
         Dim q As Question = CType(Find(builder, "lboQuestion"), ListBox).SelectedItem
         Assert.Equal("Biggest planet?", q.Question)
         Assert.Equal("Jupiter", CType(q.Answers(0), Answer).Answer)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedTopicLeavesTheBuilderOpenWithoutIt()
+        BusinessLogicTests.Fresh(AddressOf DeleteTopic)
+    End Sub
+
+    ' Topic > Edit > Delete, OK to both message boxes: the topic is gone from the list and the file.
+    Private Shared Sub DeleteTopic()
+        Dim builder As fclsBuilder = BuilderWithQuestion()
+        MenuClick(builder, "Topic/Edit")
+        Assert.Equal({"Confirm Delete", "Planets Deleted"}, Captions)
+        Assert.True(builder.Visible)
+        Assert.Empty(CType(Find(builder, "lboModule"), ListBox).Items)
+        Dim versions As New ClientTableModuleVer()
+        versions.Fill()
+        Assert.Empty(versions.ModuleVerDataSet._Table.Rows)
     End Sub
 
     <Fact>

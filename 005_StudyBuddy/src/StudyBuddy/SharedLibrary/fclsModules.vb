@@ -299,6 +299,12 @@ Public Class fclsModules
 
     End Sub
 
+    ' Mono's Close validates every box, whose handlers write into currentModule; after a delete
+    ' there is none, so nothing is validated.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return currentModule Is Nothing OrElse MyBase.ValidateChildren()
+    End Function
+
     Private Sub cboOrganization_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboOrganization.SelectedIndexChanged
         Try
             ' SelectedValue holds the Id because ValueMember is "Id".
