@@ -174,7 +174,8 @@ Public Class TeachersAssistantTests
         BusinessLogicTests.Fresh(AddressOf DeleteTopic)
     End Sub
 
-    ' Topic > Edit > Delete, OK to both message boxes: the topic is gone from the list and the file.
+    ' Topic > Edit > Delete, OK to both message boxes: the topic is gone from the list and the file,
+    ' and the builder, which showed its question, then closes back to the assistant.
     Private Shared Sub DeleteTopic()
         Dim builder As fclsBuilder = BuilderWithQuestion()
         MenuClick(builder, "Topic/Edit")
@@ -184,6 +185,8 @@ Public Class TeachersAssistantTests
         Dim versions As New ClientTableModuleVer()
         versions.Fill()
         Assert.Empty(versions.ModuleVerDataSet._Table.Rows)
+        Click(builder, "btnDone")
+        Assert.IsType(Of fclsAssistant)(Assert.Single(Application.OpenForms))
     End Sub
 
     <Fact>

@@ -356,7 +356,9 @@ Public Class fclsBuilder
 
     Private Sub txtQuestion_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQuestion.Validated
         Try
-            If txtQuestion.Text.Trim.Length > 0 Then
+            ' A hidden box keeps the text of a question that is no longer shown, such as one of a
+            ' deleted topic; Mono validates it too.
+            If txtQuestion.Visible AndAlso txtQuestion.Text.Trim.Length > 0 Then
                 CurrentQuestion.Question = txtQuestion.Text
                 ' Rebinding refreshes the edited text in the list but drops the selection.
                 ' Restoring it by index raises SelectedIndexChanged and rebinds the editor.
