@@ -88,6 +88,38 @@ Public Class VendorServerTests
         Assert.Equal("Solar system", CType(Assert.Single(TestVer.All), TestVer).TestName)
     End Sub
 
+    ' Job 15: two uploads from the Teacher's Assistant (each sends the unit, then makes a new version of
+    ' it) leave the middle version on the server; an install holding the first and the last is offered
+    ' nothing.
+    <Fact>
+    Public Sub InstalledUnitIsNotDowngraded()
+        If IO.Directory.Exists(Folder) Then IO.Directory.Delete(Folder, True)
+        BusinessLogicTests.Fresh(AddressOf CheckForUpdates, BusinessLogicTests.Fresh(AddressOf UploadTwice))
+    End Sub
+
+    ' The zips of the first and the last version are the result.
+    Private Shared Sub UploadTwice()
+        Dim t As TestVer = BusinessLogicTests.NewUnit(1)
+        Dim first As String = t.Export()
+        t.NewVersion()
+        t.Export(IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "Units")).FullName)
+        t.NewVersion()
+        AppDomain.CurrentDomain.SetData("result", {first, t.Export()})
+    End Sub
+
+    Private Shared Sub CheckForUpdates()
+        For Each zip As String In AppDomain.CurrentDomain.GetData("arg")
+            TestVer.Import(zip)
+        Next
+        Dim server As VendorServer = Nothing
+        Dim address As String = StartServer(server)
+        Try
+            Assert.False(New StudyBuddyUpdater("StudyBuddy", address & "update/", Nothing).UpdateApplication(TestVer.ExistingTests, False))
+        Finally
+            server.Stop()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub UploadedUnitAppearsInTheCatalogue()
         If IO.Directory.Exists(Folder) Then IO.Directory.Delete(Folder, True)

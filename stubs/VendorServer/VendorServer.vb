@@ -296,8 +296,8 @@ Public Class VendorServer
 #Region " Updates "
     ''' <summary>
     ''' The answer to an update check (update-protocol.md): one manifest with the ads, the promo ads,
-    ''' the units asked for where a newer one is here (or, for a purchase, the one bought, if free or
-    ''' paid for), or the program files.
+    ''' the units asked for where one here is newer than the newest version of it that the client
+    ''' names (or, for a purchase, the one bought, if free or paid for), or the program files.
     ''' </summary>
     Private Function Updates(ByVal query As Specialized.NameValueCollection) As String
         Dim files As New ArrayList
@@ -318,7 +318,7 @@ Public Class VendorServer
                 Dim asked As Integer = CInt(tcl(i).Version)
                 If tcl.IsNew Then
                     If u.Ver.Val >= asked AndAlso (u.IsFree OrElse paid.Contains(tcl(i).TestGUID.ToLower & "|" & tcl(i).Token)) Then files.Add(u.File)
-                ElseIf u.Ver.Val > asked Then
+                ElseIf u.Ver.Val > Newest(tcl, u.Info.TestId.ToString) AndAlso Not files.Contains(u.File) Then
                     files.Add(u.File)
                 End If
             Next
@@ -337,6 +337,16 @@ Public Class VendorServer
             Next
         End If
         Return doc.OuterXml
+    End Function
+
+    ''' <summary>
+    ''' The newest version of the unit that the client names, as an installed unit may be listed in
+    ''' several versions.
+    ''' </summary>
+    Private Shared Function Newest(ByVal tcl As TestColumnList, ByVal id As String) As Integer
+        For i As Integer = 0 To tcl.Count - 1
+            If tcl(i).TestGUID.Equals(id, StringComparison.OrdinalIgnoreCase) Then Newest = Math.Max(Newest, CInt(tcl(i).Version))
+        Next
     End Function
 
     ''' <summary>
