@@ -1,7 +1,7 @@
 ' Stands in for ApplicationUpdaterManager of the Microsoft Updater Application Block
 ' (Microsoft.ApplicationBlocks.Updater), which no registry serves, with only the members StudyBuddy
 ' calls. The update server answers a check with a plain XML list of offered files (described in
-' update-protocol.md); the files are fetched with WebClient.
+' the README); the files are fetched with WebClient.
 Imports System.IO
 Imports System.Net
 Imports System.Threading
@@ -25,8 +25,9 @@ Namespace Microsoft.ApplicationBlocks.Updater
             Return New ApplicationUpdaterManager
         End Function
 
-        ' Reads <updates><manifest id=".." restart=".."><file source=".."/></manifest></updates>
-        ' from the address; each file is fetched later from its source resolved against it.
+        ' Reads <updates><manifest id=".." restart=".." location=".."><file source=".."/></manifest></updates>
+        ' from the address; each file is fetched later from its source resolved against it, into the
+        ' folder that location names (Application.Location), or Downloads where it names none.
         Public Function CheckForUpdates(ByVal location As Uri) As Manifest()
             Dim doc As New XmlDocument
             Using wc As New WebClient
@@ -37,6 +38,7 @@ Namespace Microsoft.ApplicationBlocks.Updater
                 Dim m As New Manifest
                 m.ManifestId = node.GetAttribute("id")
                 m.RestartRequired = node.GetAttribute("restart") = "true"
+                If node.HasAttribute("location") Then m.Application.Location = node.GetAttribute("location")
                 Dim files As XmlNodeList = node.SelectNodes("file")
                 ReDim m.Files(files.Count - 1)
                 For i As Integer = 0 To files.Count - 1

@@ -295,18 +295,22 @@ Public Class VendorServer
 
 #Region " Updates "
     ''' <summary>
-    ''' The answer to an update check (update-protocol.md): one manifest with the ads, the promo ads,
-    ''' the units asked for where one here is newer than the newest version of it that the client
-    ''' names (or, for a purchase, the one bought, if free or paid for), or the program files.
+    ''' The answer to an update check (see the README): one manifest with the ads or the promo ads
+    ''' (located in the client's folder of that name), the units asked for where one here is newer
+    ''' than the newest version of it that the client names (or, for a purchase, the one bought, if
+    ''' free or paid for), or the program files.
     ''' </summary>
     Private Function Updates(ByVal query As Specialized.NameValueCollection) As String
         Dim files As New ArrayList
         Dim id As String = "program"
+        Dim location As String = Nothing
         If query("Ads") IsNot Nothing Then
             id = "ads"
+            location = "Ads"
             files.AddRange(Directory.GetFiles(Path.Combine(Folder, "Ads")))
         ElseIf query("AdsPromo") IsNot Nothing Then
             id = "adspromo"
+            location = "AdsPromo"
             files.AddRange(Directory.GetFiles(Path.Combine(Folder, "AdsPromo")))
         ElseIf query("TestGUID") IsNot Nothing Then
             id = "units"
@@ -332,6 +336,7 @@ Public Class VendorServer
             Dim m As XmlElement = root.AppendChild(doc.CreateElement("manifest"))
             m.SetAttribute("id", id)
             m.SetAttribute("restart", (id = "program").ToString.ToLower)
+            If location IsNot Nothing Then m.SetAttribute("location", location)
             For Each f As String In files
                 CType(m.AppendChild(doc.CreateElement("file")), XmlElement).SetAttribute("source", Path.GetFileName(f))
             Next
