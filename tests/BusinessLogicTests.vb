@@ -5,9 +5,11 @@ Public Class BusinessLogicTests
     Private Shared ReadOnly ExportDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "StudyBuddy export")
 
     ' Runs body in a new AppDomain after deleting the user file. arg goes in as the domain's "arg"
-    ' data; whatever body leaves under "result" comes back.
-    Friend Shared Function Fresh(ByVal body As CrossAppDomainDelegate, Optional ByVal arg As Object = Nothing) As Object
-        Dim d As AppDomain = AppDomain.CreateDomain("fresh", Nothing, AppDomain.CurrentDomain.SetupInformation)
+    ' data; whatever body leaves under "result" comes back. config names another .config file.
+    Friend Shared Function Fresh(ByVal body As CrossAppDomainDelegate, Optional ByVal arg As Object = Nothing, Optional ByVal config As String = Nothing) As Object
+        Dim setup As AppDomainSetup = AppDomain.CurrentDomain.SetupInformation
+        If config IsNot Nothing Then setup.ConfigurationFile = config
+        Dim d As AppDomain = AppDomain.CreateDomain("fresh", Nothing, setup)
         Try
             d.SetData("arg", arg)
             d.SetData("body", body)

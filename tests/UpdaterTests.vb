@@ -1,5 +1,6 @@
 ' Background updates (002) through StudyBuddyUpdater and the updater stand-in, against a tiny update
-' server on 127.0.0.1 that answers the check with a given list and any other address with a file.
+' server on 127.0.0.1 that answers the check with a given list and any other address with a file, or
+' against the vendor server stand-in.
 Public Class UpdaterTests
 
     Private Shared Function Serve(ByVal list As String, ByVal file As String, ByVal asked As ArrayList, ByRef address As String) As Net.HttpListener
@@ -71,6 +72,79 @@ Public Class UpdaterTests
         Assert.Equal(2, asked.Count)
         Assert.Contains("&Token=paid&New=True", asked(0))
         Assert.Equal("/update/" & Uri.EscapeDataString(IO.Path.GetFileName(zip)), asked(1))
+    End Sub
+
+    ' Job 15 as fclsMain starts it with DoUpdates on, against the vendor server stand-in: a new ad and
+    ' its list go to Ads\, a promo to AdsPromo\, the installed unit's next version is imported while
+    ' the window takes questions, then the program file brings the restart question (answered No).
+    <Fact>
+    Public Sub MainWindowUpdatesAdsUnitAndProgram()
+        Dim server As VendorServer = Nothing
+        If IO.Directory.Exists(VendorServerTests.Folder) Then IO.Directory.Delete(VendorServerTests.Folder, True)
+        Dim address As String = VendorServerTests.StartServer(server)
+        Dim ads As String = IO.Path.Combine(Application.StartupPath, "Ads")
+        Dim shipped() As Byte = IO.File.ReadAllBytes(IO.Path.Combine(ads, "Readme.txt"))
+        Dim config As String = IO.Path.Combine(IO.Path.GetTempPath(), "updates.config")
+        IO.File.WriteAllText(config, IO.File.ReadAllText(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile).Replace(
+            """DoUpdates"" value=""False"" />", """DoUpdates"" value=""True"" /><add key=""UpdateURI"" value=""" & address & "update/"" />"))
+        Try
+            IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Ads", "ad3.swf"), "ad3")
+            IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Ads", "Readme.txt"), "ad1.swf,15" & vbCrLf & "ad3.swf,15" & vbCrLf & "DONE" & vbCrLf)
+            IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "AdsPromo", "promo2.swf"), "promo2")
+            IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Program", "StudyBuddyMain.exe"), "new")
+            Dim zip As String = BusinessLogicTests.Fresh(AddressOf TwoVersions)
+            BusinessLogicTests.Fresh(AddressOf TakeUnitWhileUpdating, zip, config)
+            Assert.Contains("ad3.swf,15", IO.File.ReadAllText(IO.Path.Combine(ads, "Readme.txt")))
+            Assert.True(IO.File.Exists(IO.Path.Combine(ads, "ad3.swf")))
+            Assert.True(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "AdsPromo", "promo2.swf")))
+        Finally
+            server.Stop()
+            IO.File.WriteAllBytes(IO.Path.Combine(ads, "Readme.txt"), shipped)
+            IO.File.Delete(IO.Path.Combine(ads, "ad3.swf"))
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, "AdsPromo", "promo2.swf"))
+        End Try
+    End Sub
+
+    ' The installed unit's zip (result) and, in the server's Units, its next version.
+    Private Shared Sub TwoVersions()
+        Dim t As TestVer = BusinessLogicTests.NewUnit(60)
+        AppDomain.CurrentDomain.SetData("result", t.Export(IO.Path.GetTempPath()))
+        t.NewVersion()
+        t.Export(IO.Path.Combine(VendorServerTests.Folder, "Units"))
+    End Sub
+
+    ' A student answers the installed unit's questions, one a turn, until the restart question and its
+    ' note have come; the timer closes each dialog and keeps its caption.
+    Private Shared Sub TakeUnitWhileUpdating()
+        Dim teacher As User = User.NewUser("teacher")
+        teacher.SecurityCode = User.Security.Teacher
+        Dim student As User = User.NewUser("student")
+        student.Assign(TestVer.Import(AppDomain.CurrentDomain.GetData("arg")), teacher)
+        student.AssignedTest.Delay = 0
+        Assert.True(User.Login(student, student.Password))
+        Dim main As New fclsMain
+        Dim shown As New List(Of String), closed As New List(Of Form) From {main}
+        Dim closer As New Timer With {.Interval = 20}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In New ArrayList(Application.OpenForms)
+                                        If Not closed.Contains(f) AndAlso f.Visible Then closed.Add(f) : shown.Add(f.Text) : f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        main.Show()
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
+        Dim answered As Integer = 0
+        While shown.FindAll(Function(c) c = "Restart Required").Count < 2 AndAlso DateTime.Now < deadline
+            Application.DoEvents()
+            If answered < 59 Then answered += 1 : MainProgramTests.Answer(main, "right " & answered)
+        End While
+        closer.Stop()
+        main.Close()
+        Assert.DoesNotContain("Application Error", shown)
+        Assert.Equal(2, shown.FindAll(Function(c) c = "Restart Required").Count)
+        Dim current As New TestVer(CType(Test.All(0), Test).TestVerKey)
+        Assert.Equal(2, TestVer.All.Count)
+        Assert.Equal(60, Assert.Single(current.Modules).Questions.Count)
     End Sub
 
     <Fact>

@@ -2,10 +2,10 @@
 ' import wizard's web service proxy and updater, and the Teacher's Assistant's uploader.
 Public Class VendorServerTests
 
-    Private Shared ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "vendor server")
+    Friend Shared ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "vendor server")
 
     ' Starts the server in this domain on a free 127.0.0.1 port; returns its address.
-    Private Shared Function StartServer(ByRef server As VendorServer) As String
+    Friend Shared Function StartServer(ByRef server As VendorServer) As String
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port

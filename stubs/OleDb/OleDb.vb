@@ -1,12 +1,14 @@
 ' Stands in for System.Data.OleDb with the Microsoft Jet 4.0 provider (Windows DLLs that Mono
 ' lacks). Only the members the program calls; the work goes to SQLite through Mono.Data.Sqlite.
 ' The Jet file named by "data source" is an SQLite file; a missing one is made from the .sql
-' script of the same name beside it. Guids are stored as text.
+' script of the same name beside it. Guids are stored as text. Each thread works through its own
+' SQLite connection, as each session on one Jet file does; a statement that finds the file locked
+' by another thread waits up to "Default Timeout" seconds before it fails.
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
         Public Property ConnectionString As String
-        Private _conn As Mono.Data.Sqlite.SqliteConnection
+        Private ReadOnly _conn As New Threading.ThreadLocal(Of Mono.Data.Sqlite.SqliteConnection)
 
         Public Sub New()
         End Sub
@@ -17,8 +19,8 @@ Namespace Global.System.Data.OleDb
 
         Public ReadOnly Property State As ConnectionState
             Get
-                If _conn Is Nothing Then Return ConnectionState.Closed
-                Return _conn.State
+                If _conn.Value Is Nothing Then Return ConnectionState.Closed
+                Return _conn.Value.State
             End Get
         End Property
 
@@ -29,22 +31,22 @@ Namespace Global.System.Data.OleDb
             Dim file As String = CStr(csb("data source"))
             Dim script As String = IO.Path.ChangeExtension(file, ".sql")
             Dim create As Boolean = Not IO.File.Exists(file) AndAlso IO.File.Exists(script)
-            If _conn Is Nothing Then _conn = New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file)
-            _conn.Open()
+            If _conn.Value Is Nothing Then _conn.Value = New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file & ";Default Timeout=30")
+            _conn.Value.Open()
             If create Then
-                Using cmd As New Mono.Data.Sqlite.SqliteCommand(IO.File.ReadAllText(script), _conn)
+                Using cmd As New Mono.Data.Sqlite.SqliteCommand(IO.File.ReadAllText(script), _conn.Value)
                     cmd.ExecuteNonQuery()
                 End Using
             End If
         End Sub
 
         Public Sub Close()
-            If _conn IsNot Nothing Then _conn.Close()
+            If _conn.Value IsNot Nothing Then _conn.Value.Close()
         End Sub
 
         Friend ReadOnly Property Sqlite As Mono.Data.Sqlite.SqliteConnection
             Get
-                Return _conn
+                Return _conn.Value
             End Get
         End Property
     End Class
