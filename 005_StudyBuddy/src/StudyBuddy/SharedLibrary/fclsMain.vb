@@ -300,6 +300,7 @@ Public Class fclsMain
                 mLength(mMaxAds - 1) = CDec(aryRecord(1))
                 sLine = ReadLine(sr)
             End While
+            sr.Close()
             sr = IO.File.OpenText(Application.StartupPath & "\AdsPromo\Readme.txt")
             sLine = ReadLine(sr)
             While sLine <> "DONE"
@@ -311,6 +312,7 @@ Public Class fclsMain
                 mPromoLength(mMaxPromos - 1) = CDec(aryRecord(1))
                 sLine = ReadLine(sr)
             End While
+            sr.Close()
 
             If IO.File.Exists(Application.StartupPath & "\Ads\default.swf") Then
                 Me.flashlarge.LoadMovie(0, Application.StartupPath & "\Ads\default.swf")
