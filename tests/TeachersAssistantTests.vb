@@ -170,18 +170,36 @@ Public Class TeachersAssistantTests
     End Sub
 
     <Fact>
+    Public Sub SecondAnswerStaysWhenTheQuestionTextIsLeft()
+        BusinessLogicTests.Fresh(AddressOf EditQuestionThenSecondAnswer)
+    End Sub
+
+    ' With answer 2 selected, leaving the question text for the answer box keeps answer 2 there.
+    Private Shared Sub EditQuestionThenSecondAnswer()
+        Dim builder As fclsBuilder = BuilderWithQuestion()
+        Find(builder, "txtAnswer").Text = "Rome"
+        Click(builder, "btnAdd")
+        Enter(builder, "txtQuestion", "Capital of France?")
+        Find(builder, "txtAnswer").Text = "Paris"
+        Dim q As Question = CType(Find(builder, "lboQuestion"), ListBox).SelectedItem
+        Assert.Equal({"Rome", "Paris"}, q.Answers.Cast(Of Answer)().Select(Function(a) a.Answer))
+    End Sub
+
+    <Fact>
     Public Sub DeletedTopicLeavesTheBuilderOpenWithoutIt()
         BusinessLogicTests.Fresh(AddressOf DeleteTopic)
     End Sub
 
     ' Topic > Edit > Delete, OK to both message boxes: the topic is gone from the list and the file,
-    ' and the builder, which showed its question, then closes back to the assistant.
+    ' the answer editor no longer shows its question, and the builder then closes back to the
+    ' assistant.
     Private Shared Sub DeleteTopic()
         Dim builder As fclsBuilder = BuilderWithQuestion()
         MenuClick(builder, "Topic/Edit")
         Assert.Equal({"Confirm Delete", "Planets Deleted"}, Captions)
         Assert.True(builder.Visible)
         Assert.Empty(CType(Find(builder, "lboModule"), ListBox).Items)
+        Assert.False(Find(builder, "txtAnswer").Visible)
         Dim versions As New ClientTableModuleVer()
         versions.Fill()
         Assert.Empty(versions.ModuleVerDataSet._Table.Rows)

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The answer editor of the topic builder. It holds the question, module and current answer that
 ''' its child controls read and write through TopControl, and shows BlankIn while there is no
-''' question and AnswerListIn when there is one.
+''' question and AnswerListIn when there is one, and hides it while it has no module.
 ''' </summary>
 Public Class AnswerControlIn
     Inherits System.Windows.Forms.UserControl
@@ -41,16 +41,17 @@ Public Class AnswerControlIn
     End Property
 
     ''' <summary>
-    ''' Setting a question makes its first answer the current one and updates the child control.
+    ''' Setting another question makes its first answer the current one and updates the child
+    ''' control; setting the same one again keeps the current answer while the question holds it.
     ''' </summary>
     Public Property Question() As BusinessLogic.Question
         Get
             Return m_question
         End Get
         Set(ByVal Value As BusinessLogic.Question)
+            If Value Is Nothing OrElse Not Value Is m_question OrElse Not Value.Answers.Contains(m_currentAnswer) Then m_currentAnswer = Nothing
             m_question = Value
-            m_currentAnswer = Nothing
-            If Not Value Is Nothing AndAlso Value.Answers.Count > 0 Then
+            If m_currentAnswer Is Nothing AndAlso Not Value Is Nothing AndAlso Value.Answers.Count > 0 Then
                 m_currentAnswer = Value.Answers(0)
             End If
             UpdateControl()
@@ -63,6 +64,7 @@ Public Class AnswerControlIn
         End Get
         Set(ByVal Value As BusinessLogic.ModuleVer)
             m_module = Value
+            If Not m_answerCtrl Is Nothing Then m_answerCtrl.Visible = Not Value Is Nothing
         End Set
     End Property
 
