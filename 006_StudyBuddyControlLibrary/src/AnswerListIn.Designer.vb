@@ -98,9 +98,9 @@ Partial Class AnswerListIn
         '
         'chkTrueFalse
         '
-        Me.chkTrueFalse.Location = New System.Drawing.Point(376, 24)
+        Me.chkTrueFalse.Location = New System.Drawing.Point(272, 24)
         Me.chkTrueFalse.Name = "chkTrueFalse"
-        Me.chkTrueFalse.Size = New System.Drawing.Size(100, 20)
+        Me.chkTrueFalse.Size = New System.Drawing.Size(200, 20)
         Me.chkTrueFalse.TabIndex = 5
         Me.chkTrueFalse.Text = "Answer is True"
         '
