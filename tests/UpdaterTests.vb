@@ -77,6 +77,8 @@ Public Class UpdaterTests
     ' Job 15 as fclsMain starts it with DoUpdates on, against the vendor server stand-in: a new ad and
     ' its list go to Ads\, a promo to AdsPromo\, the installed unit's next version is imported while
     ' the window takes questions, then the program file brings the restart question (answered No).
+    ' The activation after exit, which the restart helper runs on Yes, puts that file in place and
+    ' leaves the unit in Downloads\; the next check offers nothing.
     <Fact>
     Public Sub MainWindowUpdatesAdsUnitAndProgram()
         Dim server As VendorServer = Nothing
@@ -91,14 +93,20 @@ Public Class UpdaterTests
             IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Ads", "ad3.swf"), "ad3")
             IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Ads", "Readme.txt"), "ad1.swf,15" & vbCrLf & "ad3.swf,15" & vbCrLf & "DONE" & vbCrLf)
             IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "AdsPromo", "promo2.swf"), "promo2")
-            IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Program", "StudyBuddyMain.exe"), "new")
+            IO.File.WriteAllText(IO.Path.Combine(VendorServerTests.Folder, "Program", "Program.txt"), "new")
             Dim zip As String = BusinessLogicTests.Fresh(AddressOf TwoVersions)
             BusinessLogicTests.Fresh(AddressOf TakeUnitWhileUpdating, zip, config)
             Assert.Contains("ad3.swf,15", IO.File.ReadAllText(IO.Path.Combine(ads, "Readme.txt")))
             Assert.True(IO.File.Exists(IO.Path.Combine(ads, "ad3.swf")))
             Assert.True(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "AdsPromo", "promo2.swf")))
+            Process.Start(IO.Path.Combine(Application.StartupPath, "PostApplicationExitActivationProcess.exe")).WaitForExit()
+            Assert.Equal("new", IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "Program.txt")))
+            Assert.Contains(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "Downloads")), Function(f) IO.File.Exists(IO.Path.Combine(VendorServerTests.Folder, "Units", IO.Path.GetFileName(f))))
+            Assert.False(New StudyBuddyUpdater("StudyBuddy", address & "update/", Nothing).UpdateApplication())
         Finally
             server.Stop()
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Program.txt"))
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, "AppliedManifests.txt"))
             IO.File.WriteAllBytes(IO.Path.Combine(ads, "Readme.txt"), shipped)
             IO.File.Delete(IO.Path.Combine(ads, "ad3.swf"))
             IO.File.Delete(IO.Path.Combine(Application.StartupPath, "AdsPromo", "promo2.swf"))

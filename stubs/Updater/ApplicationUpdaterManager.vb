@@ -20,6 +20,13 @@ Namespace Microsoft.ApplicationBlocks.Updater
         Public Event ActivationError(ByVal sender As Object, ByVal e As ManifestErrorEventArgs)
         Public Event ActivationCompleted(ByVal sender As Object, ByVal e As ActivationCompleteEventArgs)
 
+        ' Both in the current folder, the program's: the program update whose activation waits for
+        ' the program's exit (its id, then its files, one a line), which
+        ' PostApplicationExitActivationProcess.exe puts in place; the ids of the updates that it has
+        ' applied, which a check no longer offers.
+        Private Const PendingFile As String = "PostApplicationExitActivation.txt"
+        Private Const AppliedFile As String = "AppliedManifests.txt"
+
         ' Each call gives a new manager, so its events reach only the caller that asked for it.
         Public Shared Function GetUpdater(ByVal applicationId As String) As ApplicationUpdaterManager
             Return New ApplicationUpdaterManager
@@ -34,7 +41,9 @@ Namespace Microsoft.ApplicationBlocks.Updater
                 doc.LoadXml(wc.DownloadString(location))
             End Using
             Dim list As New ArrayList
+            Dim applied() As String = If(File.Exists(AppliedFile), File.ReadAllLines(AppliedFile), New String() {})
             For Each node As XmlElement In doc.DocumentElement.SelectNodes("manifest")
+                If Array.IndexOf(applied, node.GetAttribute("id")) >= 0 Then Continue For
                 Dim m As New Manifest
                 m.ManifestId = node.GetAttribute("id")
                 m.RestartRequired = node.GetAttribute("restart") = "true"
@@ -97,11 +106,15 @@ Namespace Microsoft.ApplicationBlocks.Updater
 
         ' The downloaded files are used where they lie, so activation checks they are there. A
         ' program update (restart="true") can't replace the running program: its activation is
-        ' aborted until the next start.
+        ' aborted and recorded for PostApplicationExitActivationProcess.exe, run after the exit.
         Public Sub Activate(ByVal manifests() As Manifest)
             For Each m As Manifest In manifests
                 RaiseEvent ActivationInitializing(Me, New ManifestEventArgs(m))
                 If m.RestartRequired Then
+                    File.WriteAllText(PendingFile, m.ManifestId & vbCrLf)
+                    For Each f As FileManifest In m.Files
+                        File.AppendAllText(PendingFile, f.Source & vbCrLf)
+                    Next
                     RaiseEvent ActivationInitializationAborted(Me, New ManifestEventArgs(m))
                     Continue For
                 End If

@@ -9,7 +9,7 @@ Namespace Microsoft.ApplicationBlocks.Updater
         Public Apply As Boolean
         Public Application As New ApplicationManifest
         Public Files() As FileManifest
-        ' restart="true": a program update, whose activation waits for the next start.
+        ' restart="true": a program update, whose activation waits for the program's exit.
         Friend RestartRequired As Boolean
     End Class
 

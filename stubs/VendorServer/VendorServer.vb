@@ -298,7 +298,8 @@ Public Class VendorServer
     ''' The answer to an update check (see the README): one manifest with the ads or the promo ads
     ''' (located in the client's folder of that name), the units asked for where one here is newer
     ''' than the newest version of it that the client names (or, for a purchase, the one bought, if
-    ''' free or paid for), or the program files.
+    ''' free or paid for), or the program files, under an id that changes with their names and
+    ''' contents, so that a client tells an update it has applied from a newer one.
     ''' </summary>
     Private Function Updates(ByVal query As Specialized.NameValueCollection) As String
         Dim files As New ArrayList
@@ -328,6 +329,13 @@ Public Class VendorServer
             Next
         Else
             files.AddRange(Directory.GetFiles(Path.Combine(Folder, "Program")))
+            files.Sort()
+            Dim md5 As Security.Cryptography.MD5 = Security.Cryptography.MD5.Create
+            Dim sum As String = ""
+            For Each f As String In files
+                sum &= Path.GetFileName(f) & "/" & Convert.ToBase64String(md5.ComputeHash(File.ReadAllBytes(f))) & "/"
+            Next
+            id = "program-" & BitConverter.ToString(md5.ComputeHash(Text.Encoding.UTF8.GetBytes(sum))).Replace("-", "")
         End If
 
         Dim doc As New XmlDocument
@@ -335,7 +343,7 @@ Public Class VendorServer
         If files.Count > 0 Then
             Dim m As XmlElement = root.AppendChild(doc.CreateElement("manifest"))
             m.SetAttribute("id", id)
-            m.SetAttribute("restart", (id = "program").ToString.ToLower)
+            m.SetAttribute("restart", id.StartsWith("program").ToString.ToLower)
             If location IsNot Nothing Then m.SetAttribute("location", location)
             For Each f As String In files
                 CType(m.AppendChild(doc.CreateElement("file")), XmlElement).SetAttribute("source", Path.GetFileName(f))
