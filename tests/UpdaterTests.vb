@@ -155,6 +155,37 @@ Public Class UpdaterTests
         Assert.Equal(60, Assert.Single(current.Modules).Questions.Count)
     End Sub
 
+    ' Yes to "Restart Required" ends the process with 0, also while a box of the main window's Load is
+    ' open (fclsMain's new-unit box), where Application.Exit left it running: the body runs in a child
+    ' runner, with a copy of PostApplicationExitActivationProcess.exe (nothing to do) as the helper.
+    <Fact>
+    Public Sub YesToRestartEndsTheProcess()
+        If Environment.GetEnvironmentVariable("RESTART_TEST_CHILD") IsNot Nothing Then
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "restart helper")
+            IO.Directory.CreateDirectory(folder)
+            IO.File.Copy(IO.Path.Combine(Application.StartupPath, "PostApplicationExitActivationProcess.exe"), IO.Path.Combine(folder, "StudyBuddyRestart.exe"), True)
+            Environment.CurrentDirectory = folder
+            Dim frm As New StudyBuddyForm
+            AddHandler frm.Load, Sub()
+                                     Dim worker As New Threading.Thread(Sub() frm.Invoke(New MethodInvoker(AddressOf frm.Restart)))
+                                     worker.IsBackground = True
+                                     worker.Start()
+                                     MessageBox.Show(frm, "You are now beginning a new Unit.")
+                                 End Sub
+            Application.Run(frm)
+            Return
+        End If
+        Dim psi As New ProcessStartInfo("mono", "xunit.console.exe StudyBuddy.Tests.dll -method StudyBuddy.Tests.UpdaterTests.YesToRestartEndsTheProcess")
+        psi.UseShellExecute = False
+        psi.WorkingDirectory = Application.StartupPath
+        psi.EnvironmentVariables("RESTART_TEST_CHILD") = "1"
+        Dim child As Process = Process.Start(psi)
+        Dim ended As Boolean = child.WaitForExit(60000)
+        If Not ended Then child.Kill()
+        Assert.True(ended)
+        Assert.Equal(0, child.ExitCode)
+    End Sub
+
     <Fact>
     Public Sub NothingOfferedStartsNoDownload()
         Dim asked As New ArrayList

@@ -416,9 +416,11 @@ Public Class StudyBuddyForm
         Catch ex As Exception
             HandleError(ex)
         End Try
-        ' The flag is set before Application.Exit, so closing handlers can check IsRestarting.
         _restart = True
-        Application.Exit()
+        ' The process ends here, with 0. The question comes from the updater through Invoke, often
+        ' while a box of fclsMain's Load is open (the new unit's); under Mono, Application.Exit in
+        ' that box's loop waits without end to hide it, or ends only that loop, so the process stayed.
+        Environment.Exit(0)
     End Sub
 
     Public ReadOnly Property IsRestarting() As Boolean
