@@ -1,14 +1,14 @@
 ' Forms library (005): the login dialog and its password hint, driven through their controls as a
-' user drives them. A timer answers the password hint and closes the message boxes, noting each
-' caption (under Mono a message box is a form, MessageBoxForm).
+' user drives them. A timer answers the password hint and the modal login's password box, and closes
+' the message boxes, noting each caption (under Mono a message box is a form, MessageBoxForm).
 Public Class FormsLibraryTests
 
     Private Shared Answers As New Queue(Of String)
     Private Shared Captions As New List(Of String)
     Private Shared Busy As Boolean
 
-    ' Seeds a teacher and a student with a hint; opens the login and picks the student.
-    Private Shared Function OpenLogin() As fclsLogin
+    ' Seeds a teacher and a student with a hint; the login picks the student as it loads.
+    Private Shared Function NewLogin() As fclsLogin
         Assert.Empty(User.All)
         User.NewUser("teacher").SecurityCode = User.Security.Teacher
         Dim s As User = User.NewUser("student")
@@ -19,9 +19,10 @@ Public Class FormsLibraryTests
         AddHandler t.Tick, AddressOf Answer
         t.Start()
         Dim login As New fclsLogin
-        login.Show()
-        Dim cbo As ComboBox = Find(login, "cboUsers")
-        cbo.SelectedIndex = cbo.FindStringExact("student")
+        AddHandler login.Load, Sub()
+                                   Dim cbo As ComboBox = Find(login, "cboUsers")
+                                   cbo.SelectedIndex = cbo.FindStringExact("student")
+                               End Sub
         Return login
     End Function
 
@@ -34,9 +35,10 @@ Public Class FormsLibraryTests
             If f.GetType().Name = "MessageBoxForm" Then
                 Captions.Add(f.Text)
                 f.Close()
-            ElseIf TypeOf f Is fclsPwdHint AndAlso Not Busy AndAlso Answers.Count > 0 Then
+            ElseIf f.Modal AndAlso Not Busy AndAlso Answers.Count > 0 Then
+                ' The password hint, or the login shown as the programs show it.
                 Busy = True
-                Find(f, "tbAnswer").Text = Answers.Dequeue()
+                Find(f, If(TypeOf f Is fclsLogin, "txtPassword", "tbAnswer")).Text = Answers.Dequeue()
                 f.BeginInvoke(New Action(Of Form)(AddressOf ClickOk), f)
             End If
         Next
@@ -53,17 +55,15 @@ Public Class FormsLibraryTests
         BusinessLogicTests.Fresh(AddressOf Login)
     End Sub
 
+    ' Shown modal, as the programs show it: an empty and a wrong password each keep it open.
     Private Shared Sub Login()
-        Dim login As fclsLogin = OpenLogin()
-        Dim ok As Button = Find(login, "btnOK")
-        Find(login, "txtPassword").Text = "Secret"
-        ok.PerformClick()
-        Assert.False(User.IsUserLoggedIn)
-        Assert.Equal({"Password Error"}, Captions)
-        Find(login, "txtPassword").Text = "secret"
-        ok.PerformClick()
+        Dim login As fclsLogin = NewLogin()
+        Answers.Enqueue("")
+        Answers.Enqueue("Secret")
+        Answers.Enqueue("secret")
+        login.ShowDialog()
+        Assert.Equal({"Password Error", "Password Error"}, Captions)
         Assert.Equal("student", User.CurrentUser.UserName)
-        Assert.True(login.IsDisposed)
     End Sub
 
     <Fact>
@@ -73,7 +73,8 @@ Public Class FormsLibraryTests
 
     ' A wrong answer keeps the hint open for another try; the right one (any case) fills the password.
     Private Shared Sub Hint()
-        Dim login As fclsLogin = OpenLogin()
+        Dim login As fclsLogin = NewLogin()
+        login.Show()
         Answers.Enqueue("Max")
         Answers.Enqueue(" rex")
         CType(Find(login, "btnPasswordHint"), Button).PerformClick()
