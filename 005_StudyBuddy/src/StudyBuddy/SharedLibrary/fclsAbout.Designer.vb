@@ -54,6 +54,7 @@ Partial Class fclsAbout
         Me.lblAppName.Size = New System.Drawing.Size(400, 24)
         Me.lblAppName.TabIndex = 1
         Me.lblAppName.Text = "AppName"
+        Me.lblAppName.UseMnemonic = False
         '
         'lblCompany
         '
@@ -62,6 +63,7 @@ Partial Class fclsAbout
         Me.lblCompany.Size = New System.Drawing.Size(400, 16)
         Me.lblCompany.TabIndex = 2
         Me.lblCompany.Text = "CompanyName"
+        Me.lblCompany.UseMnemonic = False
         '
         'lblCopyright
         '
@@ -70,6 +72,7 @@ Partial Class fclsAbout
         Me.lblCopyright.Size = New System.Drawing.Size(400, 16)
         Me.lblCopyright.TabIndex = 3
         Me.lblCopyright.Text = "Copyright"
+        Me.lblCopyright.UseMnemonic = False
         '
         'lblPatent
         '
@@ -78,6 +81,7 @@ Partial Class fclsAbout
         Me.lblPatent.Size = New System.Drawing.Size(400, 16)
         Me.lblPatent.TabIndex = 4
         Me.lblPatent.Text = "Patent"
+        Me.lblPatent.UseMnemonic = False
         '
         'lblCredits
         '
