@@ -88,6 +88,38 @@ Public Class VendorServerTests
         Assert.Equal("Solar system", CType(Assert.Single(TestVer.All), TestVer).TestName)
     End Sub
 
+    ' Job 13: a search, Back and a new search in the import wizard list only the new search's units;
+    ' its rows are priced and bought by their index.
+    <Fact>
+    Public Sub NewSearchListsOnlyItsOwnUnits()
+        If IO.Directory.Exists(Folder) Then IO.Directory.Delete(Folder, True)
+        BusinessLogicTests.Fresh(AddressOf ExportUnits)
+        BusinessLogicTests.Fresh(AddressOf SearchTwice)
+    End Sub
+
+    ' The steps that fclsImport's keyword page and results page queue, run in turn on the form.
+    Private Shared Sub SearchTwice()
+        Dim server As VendorServer = Nothing
+        Dim address As String = StartServer(server)
+        Assert.NotNull(StudyBuddyResources.Resources) ' before the first SOAP call, as in FindBuyAndDownload
+        Dim frm As New fclsImport
+        frm.pWebService.Url = address & "WebService.asmx"
+        Dim member As Func(Of String, Object) = Function(name) frm.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm, Nothing)
+        Dim rows As ListView.ListViewItemCollection = CType(member("lvResults"), ListView).Items
+        rows.Clear() ' as the wizard's Load does
+        Try
+            For Each word As String In {"system", "moons"}
+                CType(member("KeywordsTextBox"), TextBox).Text = word
+                For Each page As SubType In {SubType.btnApplyKeywords_Click, SubType.WizardSelect_Enter}
+                    Call New webServiceThreadClass With {.formImport = frm, .type = page}.WebServiceThread(Nothing)
+                Next
+            Next
+        Finally
+            server.Stop()
+        End Try
+        Assert.Equal("Moons", Assert.Single(rows).Text)
+    End Sub
+
     ' Job 15: two uploads from the Teacher's Assistant (each sends the unit, then makes a new version of
     ' it) leave the middle version on the server; an install holding the first and the last is offered
     ' nothing.

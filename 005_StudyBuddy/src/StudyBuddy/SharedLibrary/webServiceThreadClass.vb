@@ -85,6 +85,7 @@ Namespace StudyBuddy.SharedLibrary
                                     formImport.VScrollBar1.LargeChange = 5
 
                                     formImport.parlDownloadedPageStatus.Clear()
+                                    formImport.lvResults.Items.Clear()
                                     ' Pages are the test count divided by 5, rounded up. For
                                     ' example, 12 tests give 12 \ 5 = 2, and the remainder 2 adds
                                     ' a third page. 10 tests give exactly 2 pages.
