@@ -30,12 +30,14 @@ Public Class NewRegion
     ''' Creates one region per row. Each fills itself from its row through Load.
     ''' </summary>
     Private Shared Sub LoadAll()
+        SyncLock GetType(NewRegion)
         If _all Is Nothing Then
             _all = New RegionList
             For Each row As ClientDbRegion._TableRow In Tbl.RegionDataSet._Table
                 _all.Add(New NewRegion(row.RegionId))
             Next
         End If
+        End SyncLock
     End Sub
 
     Public Shared ReadOnly Property All() As RegionList

@@ -20,6 +20,7 @@ Public Class Types
 	End Property
 
 	Private Shared Sub LoadAll()
+		SyncLock GetType(Types)
 		If _all Is Nothing Then
 			_all = New TypesList
 			Dim row As ClientDbType._TableRow
@@ -28,6 +29,7 @@ Public Class Types
 				_all.Add(New Types(row.TypeId))
 			Next
 		End If
+		End SyncLock
 	End Sub
 
 	Public Shared ReadOnly Property All() As TypesList
