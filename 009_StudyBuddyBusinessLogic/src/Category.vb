@@ -29,6 +29,7 @@ Public Class Category
 	''' All.
 	''' </summary>
 	Private Shared Sub LoadAll()
+		SyncLock GetType(Category)
 		If _all Is Nothing Then
 			_all = New CategoryList()
 			Dim cRow As ClientDbCategory._TableRow
@@ -36,6 +37,7 @@ Public Class Category
 				_all.Add(New Category(cRow.CategoryId))
 			Next
 		End If
+		End SyncLock
 	End Sub
 
 	Public Shared ReadOnly Property All() As CategoryList

@@ -27,6 +27,7 @@ Public Class Language
     Private Shared Sub LoadAll()
         ' Built once. Rows that reach the table after the first call appear in All only if they
         ' are added to this list.
+        SyncLock GetType(Language)
         If _all Is Nothing Then
             _all = New LanguageList()
             For Each row As ClientDbLanguage._TableRow In Tbl.LanguageDataSet._Table
@@ -34,6 +35,7 @@ Public Class Language
                 _all.Add(New Language(row.LanguageId))
             Next
         End If
+        End SyncLock
     End Sub
 
     ''' <summary>

@@ -28,12 +28,14 @@ Public Class Level
     Private Shared Sub LoadAll()
         ' Built once. Rows that reach the table after the first call appear in All only if they
         ' are added to this list.
+        SyncLock GetType(Level)
         If _all Is Nothing Then
             _all = New LevelList()
             For Each row As ClientDbLevel._TableRow In Tbl.LevelDataSet._Table
                 _all.Add(New Level(row.LevelId))
             Next
         End If
+        End SyncLock
     End Sub
 
     Public Shared ReadOnly Property All() As StudyBuddy.BusinessLogic.LevelList
