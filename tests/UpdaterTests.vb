@@ -122,7 +122,7 @@ Public Class UpdaterTests
     End Sub
 
     ' A student answers the installed unit's questions, one a turn, until the restart question and its
-    ' note have come; the timer closes each dialog and keeps its caption.
+    ' note have come; the timer closes each dialog (again while it still shows) and keeps its caption.
     Private Shared Sub TakeUnitWhileUpdating()
         Dim teacher As User = User.NewUser("teacher")
         teacher.SecurityCode = User.Security.Teacher
@@ -135,7 +135,10 @@ Public Class UpdaterTests
         Dim closer As New Timer With {.Interval = 20}
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In New ArrayList(Application.OpenForms)
-                                        If Not closed.Contains(f) AndAlso f.Visible Then closed.Add(f) : shown.Add(f.Text) : f.Close()
+                                        If f IsNot main AndAlso f.Visible Then
+                                            If Not closed.Contains(f) Then closed.Add(f) : shown.Add(f.Text)
+                                            f.Close()
+                                        End If
                                     Next
                                 End Sub
         closer.Start()
