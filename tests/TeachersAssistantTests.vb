@@ -237,6 +237,13 @@ Public Class TeachersAssistantTests
         Dim row As ClientDbTestAssign._TableRow = Assert.Single(New ClientTableTestAssign(amy.Id).TestAssignDataSet._Table.Rows)
         Assert.Equal(unit.Key.TestId, row.TestId)
         Assert.Equal(1, row.TeacherId)
+        ' Picking amy again shows her assignment and keeps its settings.
+        Enter(assign, "txtAsk", "7")
+        Pick(assign, "cboUsers", "teacher")
+        Pick(assign, "cboUsers", "amy")
+        Assert.Equal("7", Find(assign, "txtAsk").Text)
+        row = Assert.Single(New ClientTableTestAssign(amy.Id).TestAssignDataSet._Table.Rows)
+        Assert.Equal(7S, row.NbrToAsk)
     End Sub
 
     ' The teacher "teacher" (password "secret"), user 1, in the user file as the setup wizard leaves it.

@@ -605,10 +605,10 @@ Public Class fclsAssign
                     Else
 
                         'Check if the User is in a Exam
-                        If Not IsExamInProgress Then
-                            ' With no exam in progress, picking a test assigns it at once with no
-                            ' confirmation. During an exam, reselecting the already assigned test
-                            ' does nothing.
+                        If Not IsExamInProgress AndAlso (TestAssignment Is Nothing OrElse Not CurrentTest.Key.Equals(TestAssignment.AssignedTest.Key)) Then
+                            ' With no exam in progress, picking another test assigns it at once
+                            ' with no confirmation. Showing or reselecting the already assigned
+                            ' test does nothing.
                             Call Assign()
                         ElseIf Not CurrentTest.Key.Equals(TestAssignment.AssignedTest.Key) Then
                             'If the user currently has a test in progess.
