@@ -37,6 +37,8 @@ Public Class MainProgramTests
                 Saved = String.Format("answered {0}, points {1}, score {2}", exam.Answered, exam.Points, exam.Score)
             End If
             If TypeOf f Is fclsReportTest AndAlso Choice IsNot Nothing AndAlso Find(f, Choice).Visible Then
+                ' The passed-Finals card's Retake goes with its level list: Mid-Term is picked.
+                If Choice = "btnRetakeLevel" Then CType(Find(f, "cboLevel"), ComboBox).SelectedIndex = 1
                 CType(Find(f, Choice), Button).PerformClick()
             Else
                 f.Close()

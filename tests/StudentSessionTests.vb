@@ -25,7 +25,7 @@ Public Class StudentSessionTests
         main.Show()
         Dim key As ExamTestKey = student.AssignedTest.Exam.Key
         Dim steps(,) As String = {{"wrong 1", "btnRetakeTest", "OpenBook"}, {"right 1", "btnMoveOn", "MidTerm"},
-            {"right 1", "btnMoveOn", "Finals"}, {"right 1", "btnRetakeLevel", "Finals"}, {"right 1", "btnExit", "OpenBook"}}
+            {"right 1", "btnMoveOn", "Finals"}, {"right 1", "btnRetakeLevel", "MidTerm"}, {"right 1", "btnMoveOn", "Finals"}, {"right 1", "btnExit", "OpenBook"}}
         For i As Integer = 0 To steps.GetUpperBound(0)
             MainProgramTests.Choice = steps(i, 1)
             MainProgramTests.Answer(main, steps(i, 0))

@@ -53,7 +53,7 @@ Namespace StudyBuddy.SharedLibrary
         End Property
 
         ''' <summary>
-        ''' Only the Retake Test button sets this, so read it only when Result is RetakeTest.
+        ''' Only the Retake buttons set this, so read it only when Result is RetakeTest.
         ''' </summary>
         Public ReadOnly Property RetakeTestStartLevel() As ExamLevel
             Get
@@ -189,8 +189,8 @@ Namespace StudyBuddy.SharedLibrary
 
         Private Sub btnRetakeLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRetakeLevel.Click
 
-            _result = TestReportResult.RetakeLevel
-            Me.Close()
+            ' Shown with cboLevel: retakes the Test from the level picked there.
+            btnRetakeTest_Click(sender, e)
 
         End Sub
 
