@@ -603,12 +603,12 @@ Public Class fclsMain
     Public Delegate Sub SendMailDelegate(ByVal subj As String, ByVal msg As String, ByVal toAddr As String, ByVal ccAddr As String)
 
     ''' <summary>
-    ''' The mail is sent on a thread-pool thread through BeginInvoke, so the form does not wait on
-    ''' the SMTP server. The method is Shared and takes everything it needs as arguments.
+    ''' The mail is sent on its own foreground thread, so the form does not wait on the SMTP server
+    ''' and the program ends only after the send. The method is Shared and takes everything it needs as arguments.
     ''' </summary>
     Private Shared Sub AsyncSendMail(ByVal subj As String, ByVal msg As String, ByVal toAddr As String, ByVal ccAddr As String)
         Dim smd As New SendMailDelegate(AddressOf fclsMain.SendMail)
-        smd.BeginInvoke(subj, msg, toAddr, ccAddr, Nothing, Nothing)
+        Call New Threading.Thread(Sub() smd(subj, msg, toAddr, ccAddr)).Start()
     End Sub
 
     Private Shared Sub SendMail(ByVal subj As String, ByVal msg As String, ByVal toAddr As String, ByVal ccAddr As String)
