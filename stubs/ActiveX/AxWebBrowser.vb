@@ -9,10 +9,6 @@ Namespace AxSHDocVw
 
         Private mUrl As String
 
-        Public Sub New()
-            TextAlign = ContentAlignment.MiddleCenter
-        End Sub
-
         ''' <summary>
         ''' The saved ActiveX state; no state is shipped, so Nothing is usual and nothing reads it.
         ''' </summary>
