@@ -604,7 +604,8 @@ Public Class fclsMain
 
     ''' <summary>
     ''' The mail is sent on its own foreground thread, so the form does not wait on the SMTP server
-    ''' and the program ends only after the send. The method is Shared and takes everything it needs as arguments.
+    ''' and the program ends only after the send. The method is Shared and takes everything it needs
+    ''' as arguments.
     ''' </summary>
     Private Shared Sub AsyncSendMail(ByVal subj As String, ByVal msg As String, ByVal toAddr As String, ByVal ccAddr As String)
         Dim smd As New SendMailDelegate(AddressOf fclsMain.SendMail)
