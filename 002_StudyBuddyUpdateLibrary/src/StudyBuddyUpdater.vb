@@ -233,6 +233,7 @@ Partial Public Class StudyBuddyUpdater
 
         ' ToArray with the element type gives a Manifest() that the CType accepts; plain ToArray
         ' would give Object().
+        activatedManifests = 0
         updater.Activate(CType(manifestsToBeActivated.ToArray(GetType(Manifest)), Manifest()))
         ' Activation is called for this set of downloads.
         ' Reset the list of manifests to be activated for
@@ -279,10 +280,11 @@ Partial Public Class StudyBuddyUpdater
     Private Sub updater_DownloadError(ByVal sender As Object, ByVal e As ManifestErrorEventArgs) Handles updater.DownloadError
         UpdateList("DownloadError for manifest: " & CType(e, ManifestEventArgs).Manifest.ManifestId.ToString() & vbLf & e.Exception.Message)
         RaiseEvent DNLD_ERROR("DownloadError for manifest: " & CType(e, ManifestEventArgs).Manifest.ManifestId.ToString() & vbLf & e.Exception.Message)
-        ' Set releases a thread waiting in GetTests. The immediate Reset clears the signal when
-        ' nobody was waiting, so a later WaitOne is not released by an earlier batch.
+        ' getTestsDone releases GetTests, also when it reaches WaitOne later. The shared event's
+        ' immediate Reset clears its signal when nobody was waiting.
         getTestsEndEvent.Set()
         getTestsEndEvent.Reset()
+        getTestsDone.Set()
     End Sub
     Private Sub updater_ActivationInitializing(ByVal sender As Object, ByVal e As ManifestEventArgs) Handles updater.ActivationInitializing
         UpdateList("ActivationInitializing for manifest: " & e.Manifest.ManifestId.ToString())
@@ -307,19 +309,25 @@ Partial Public Class StudyBuddyUpdater
         End Try
         getTestsEndEvent.Set()
         getTestsEndEvent.Reset()
+        getTestsDone.Set()
     End Sub
     Private Sub updater_ActivationError(ByVal sender As Object, ByVal e As ManifestErrorEventArgs) Handles updater.ActivationError
         UpdateList("ActivationError for manifest: " & CType(e, ManifestEventArgs).Manifest.ManifestId.ToString() & vbLf & e.Exception.Message)
         RaiseEvent ACT_ERROR("ActivationError for manifest: " & CType(e, ManifestEventArgs).Manifest.ManifestId.ToString() & vbLf & e.Exception.Message)
         getTestsEndEvent.Set()
         getTestsEndEvent.Reset()
+        getTestsDone.Set()
     End Sub
 
     ''' <summary>
     ''' Shared by every updater instance, so an end signal from any of them releases a thread
-    ''' blocked in GetTests.
+    ''' blocked on it.
     ''' </summary>
     Public Shared getTestsEndEvent As New AutoResetEvent(False)
+    ' Set once this instance's download has ended; it stays set so a later WaitOne still returns.
+    Private getTestsDone As New ManualResetEvent(False)
+    ' Activations completed for the current batch.
+    Private activatedManifests As Integer = 0
     Private Sub updater_ActivationCompleted(ByVal sender As Object, ByVal e As ActivationCompleteEventArgs) Handles updater.ActivationCompleted
 
         UpdateList("ActivationCompleted for manifest: " & CType(e, ManifestEventArgs).Manifest.ManifestId.ToString())
@@ -327,8 +335,10 @@ Partial Public Class StudyBuddyUpdater
 
         ' The waiter is released before the import below runs. GetTests uses UtilDownload, which
         ' the import skips.
+        Dim lastActivated As Boolean = (Interlocked.Increment(activatedManifests) = applicableManifests)
         getTestsEndEvent.Set()
         getTestsEndEvent.Reset()
+        If lastActivated Then getTestsDone.Set()
 
         Try
             If UpdateFor = UpdateReason.NewTest Or UpdateFor = UpdateReason.Test Then
@@ -360,9 +370,9 @@ Partial Public Class StudyBuddyUpdater
             ' Completing one step starts the next: ads, then promo ads, then existing tests, then
             ' the program itself. A step with nothing to download advances at once in UpdateThread
             ' instead.
-            If UpdateFor = UpdateReason.Ads Then UpdateAdsPromo()
-            If UpdateFor = UpdateReason.AdsPromo Then UpdateExistingTests()
-            If UpdateFor = UpdateReason.Test Then
+            If lastActivated AndAlso UpdateFor = UpdateReason.Ads Then UpdateAdsPromo()
+            If lastActivated AndAlso UpdateFor = UpdateReason.AdsPromo Then UpdateExistingTests()
+            If lastActivated AndAlso UpdateFor = UpdateReason.Test Then
                 If Not UpdateApplication() Then
                 End If
             End If
@@ -458,7 +468,7 @@ Partial Public Class StudyBuddyUpdater
     Public Shared Function GetTests(ByVal tcl As TestColumnList, ByVal Path As String, ByVal frm As StudyBuddyForm) As Boolean
         Dim upd As New StudyBuddyUpdater(appID, updURI, frm)
         If upd.UpdateApplication(tcl, True, Path) Then
-            getTestsEndEvent.WaitOne()
+            upd.getTestsDone.WaitOne()
             Return True
         Else
             Return False
