@@ -44,7 +44,7 @@ Partial Public Class __fclsEmail
 
         Dim strBody As String = "Module: " & objExam.CurrentModule.ModuleName & " (Level: " & objExam.TestLevel & ")" & vbCrLf
         objMailMessage.Body = strBody
-        objMailMessage.Body &= vbCrLf
+        objMailMessage.Body &= "<br><br>"
 
         'Check User Pass Fail Status.---------------------------------------------------------------------------------
         If (CurrentUser.AssignedTest.Exam.IsPassed) Then
