@@ -386,6 +386,7 @@ Public Class fclsBuilder
 
                     If answers.Count = 0 Then
                         Answer = New Answer("New Answer Here")
+                        answers.Add(Answer)
                     Else
                         Answer = answers(0)
                         Answer.Answer = "New Answer Here"
@@ -607,6 +608,7 @@ Public Class fclsBuilder
                 If File.Exists(sFilePath) Then
                     Dim fclsViewPicture As New fclsViewPicture(sFilePath)
                     fclsViewPicture.ShowDialog()
+                    fclsViewPicture.Dispose()
                     fclsViewPicture = Nothing
                 End If
             End If
