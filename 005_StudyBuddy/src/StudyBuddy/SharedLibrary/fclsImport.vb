@@ -67,10 +67,10 @@ Partial Public Class fclsImport
     Private Declare Function SendMessage _
         Lib "user32" Alias "SendMessageA" _
         (ByVal hwnd As IntPtr, _
-         ByVal wMsg As Int64, _
-         ByVal wParam As Int64, _
-         ByVal lParam As Int64) _
-         As Long
+         ByVal wMsg As Int32, _
+         ByVal wParam As Int32, _
+         ByVal lParam As Int32) _
+         As Int32
 
     ''' <summary>
     ''' Read once when the form is constructed. A key missing from the config file gives Nothing
