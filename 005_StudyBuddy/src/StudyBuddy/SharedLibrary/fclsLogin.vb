@@ -85,9 +85,11 @@ Partial Public Class fclsLogin
 
     Private Sub btnPasswordHint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPasswordHint.Click
         Dim selectedUser As User = CType(cboUsers.SelectedItem, User)
+        If selectedUser Is Nothing Then Return
         If selectedUser.HintQuestion.Length > 0 Then
             Dim frmPassHint As New fclsPwdHint(selectedUser.HintQuestion, selectedUser.HintAnswer)
             Dim answer As DialogResult = frmPassHint.ShowDialog()
+            frmPassHint.Dispose()
             If answer = DialogResult.OK Then
                 MessageBox.Show(Me, "Correct, your password is: '" + selectedUser.Password + "'", "Correct Answer", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 txtPassword.Text = selectedUser.Password
