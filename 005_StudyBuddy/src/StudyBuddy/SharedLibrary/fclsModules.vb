@@ -79,7 +79,9 @@ Public Class fclsModules
             ' DisplayMember and ValueMember are set before SelectedValue, so the match is made on
             ' Id.
             cboOrganization.SelectedValue = currentModule.OrganizationId
-            cboOrganization.Text = "General Public"
+            If cboOrganization.SelectedIndex = -1 Then
+                cboOrganization.Text = "General Public"
+            End If
         Catch ex As Exception
             HandleError(ex, "Error")
         End Try
@@ -307,8 +309,9 @@ Public Class fclsModules
 
     Private Sub cboOrganization_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboOrganization.SelectedIndexChanged
         Try
-            ' SelectedValue holds the Id because ValueMember is "Id".
-            If cboOrganization.SelectedValue <> currentModule.OrganizationId Then
+            ' SelectedValue holds the Id because ValueMember is "Id". The binding in Load changes
+            ' the selection too, and is ignored like the lists' changes.
+            If Not IsIgnoreIndexChanged AndAlso cboOrganization.SelectedValue <> currentModule.OrganizationId Then
 
                 currentModule.OrganizationId = CType(cboOrganization.SelectedValue, Integer)
             End If
@@ -507,6 +510,7 @@ Public Class fclsModules
         End Try
 
         e.DrawFocusRectangle()
+        p.Dispose()
     End Sub
 
 End Class
