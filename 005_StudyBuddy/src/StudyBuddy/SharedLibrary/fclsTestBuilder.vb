@@ -444,7 +444,7 @@ Public Class fclsTestBuilder
         '// Make sure that the drag came from the listbox with the TEXT!
         If lboDragSource Is lboModule Then
             '// Continue if there is an item being dragged
-            If Not mdlDrag Is Nothing Then
+            If Not mdlDrag Is Nothing AndAlso Not currentTest Is Nothing Then
 
                 currentTest.Modules.Add(mdlDrag)
                 BindTestModules()
@@ -1395,7 +1395,7 @@ Public Class fclsTestBuilder
 
         Dim mdl As ModuleVer = CType(lboModule.SelectedItem, ModuleVer)
 
-        If Not mdl Is Nothing Then
+        If Not mdl Is Nothing AndAlso Not currentTest Is Nothing Then
             currentTest.Modules.Add(mdl)
             BindTestModules()
             ChangeCaption()
