@@ -108,10 +108,10 @@ Public Class fclsUsersForm
 
     ''' <summary>
     ''' Validated fires after Leave whether or not the check passed, since no check cancels
-    ''' Validating. Blank or unchanged text is never written to currentUser.
+    ''' Validating. Blank, unchanged or rejected text is never written to currentUser.
     ''' </summary>
     Private Sub txtFirstName_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFirstName.Validated
-        If Trim(txtFirstName.Text).Length > 0 AndAlso txtFirstName.Text <> currentUser.FirstName Then
+        If IsUpdateOk AndAlso Trim(txtFirstName.Text).Length > 0 AndAlso txtFirstName.Text <> currentUser.FirstName Then
             currentUser.FirstName = txtFirstName.Text
         End If
     End Sub
@@ -140,7 +140,7 @@ Public Class fclsUsersForm
         txtLastName_Validate()
     End Sub
     Private Sub txtLastName_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLastName.Validated
-        If Trim(txtLastName.Text).Length > 0 AndAlso txtLastName.Text <> currentUser.LastName Then
+        If IsUpdateOk AndAlso Trim(txtLastName.Text).Length > 0 AndAlso txtLastName.Text <> currentUser.LastName Then
             currentUser.LastName = txtLastName.Text
         End If
     End Sub
@@ -198,8 +198,8 @@ Public Class fclsUsersForm
             MessageBox.Show("User Name Already Exists. Choose Another User Name...", "Teachers Assistant", MessageBoxButtons.OK, MessageBoxIcon.Stop)
             txtUsername.Focus()
             txtUsername.SelectAll()
+            IsUpdateOk = False
         End If
-        IsUpdateOk = True
     End Sub
     Private Sub txtUsername_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUsername.Leave
         txtUsername_Validate()
@@ -207,7 +207,7 @@ Public Class fclsUsersForm
     Private Sub txtUsername_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUsername.Validated
 
         'Need to check it has changed before doing anything...
-        If Trim(txtUsername.Text).Length > 0 AndAlso txtUsername.Text <> currentUser.UserName Then
+        If IsUpdateOk AndAlso Trim(txtUsername.Text).Length > 0 AndAlso txtUsername.Text <> currentUser.UserName Then
 
             currentUser.UserName = txtUsername.Text
 
@@ -365,7 +365,7 @@ Public Class fclsUsersForm
         cboUsers.SelectedIndex = cboUsers.Items.Count - 1
         cboUsers.EndUpdate()
 
-        Dim SelItemIndex As Long = cboUsers.FindString("NewStudent")
+        Dim SelItemIndex As Long = cboUsers.FindStringExact(userName)
         cboUsers.SelectedIndex = SelItemIndex
 
         IsUpdateOk = True
@@ -755,15 +755,24 @@ Public Class fclsUsersForm
     ''' decides whether to close.
     ''' </summary>
     Public Function ValAll() As Boolean
+        Dim allOk As Boolean = True
         txtEmail_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtFirstName_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtHintAnswer_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtHintQuestion_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtLastName_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtPassword_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtUsername_Validate()
+        allOk = allOk And CBool(IsUpdateOk)
         txtZip_Validate()
-        Return IsUpdateOk
+        allOk = allOk And CBool(IsUpdateOk)
+        Return allOk
     End Function
 
     Private Sub btnAddUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddUser.Click
