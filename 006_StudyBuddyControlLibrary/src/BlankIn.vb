@@ -17,6 +17,11 @@ Public Class BlankIn
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        If DesignMode() Then
+            modName = "Unit"
+        Else
+            modName = StudyBuddyResources.Resources.ModuleName
+        End If
         'Initialize Message
         Message.Text = "No " + modName + " or Question selected." & vbNewLine & vbNewLine
         Message.Text = Message.Text + "Steps to create a " + modName + ":" & vbNewLine
@@ -41,6 +46,12 @@ Public Class BlankIn
             modName = StudyBuddyResources.Resources.ModuleName
         End If
 
+        Message.Text = "No " + modName + " or Question selected." & vbNewLine & vbNewLine
+        Message.Text = Message.Text + "Steps to create a " + modName + ":" & vbNewLine
+        Message.Text = Message.Text + "1. Select or Add " + modName + vbNewLine
+        Message.Text = Message.Text + "2. Select or Add Question" & vbNewLine
+        Message.Text = Message.Text + "3. Select Question Type" & vbNewLine
+        Message.Text = Message.Text + "4. Add Answers and Hints" & vbNewLine
     End Sub
 
     Public Overrides Sub ClearAnswers()
