@@ -26,12 +26,12 @@ Public Class ImportTest
 
                 Dim paths() As String
 
-                While line <> Nothing
+                While line IsNot Nothing
 
                     ' Lines starting with "/" are treated as comments.
-                    If line.Trim.Substring(0, 1) <> "/" Then
+                    If line.Trim.Length > 0 AndAlso line.Trim.Substring(0, 1) <> "/" Then
 
-                        If line.Trim.Substring(0, 5).ToUpper = "PATH=" Then
+                        If line.Trim.Length >= 5 AndAlso line.Trim.Substring(0, 5).ToUpper = "PATH=" Then
 
                             Dim lastIndex As Integer
                             Dim i As Integer
@@ -57,7 +57,7 @@ Public Class ImportTest
                                     ' A value with a drive letter, such as "D:\Pkgs", is kept
                                     ' as given; any other value, such as "Tests", becomes the
                                     ' startup folder plus "\Tests".
-                                    If line.Substring(1, 2) = ":\" Then
+                                    If line.Length >= 3 AndAlso line.Substring(1, 2) = ":\" Then
                                         paths(ll - 1) = line
                                     Else
                                         paths(ll - 1) = Application.StartupPath & "\" & line
@@ -172,12 +172,14 @@ Public Class ImportTestLog
     Public Sub Write(ByVal strBuf As String)
         Dim i As Integer
         For i = 0 To strBuf.Length - 1
-            ' Each character is written as one byte; Convert.ToByte throws for a character
-            ' above 255.
-            logFile.WriteByte(Convert.ToByte(Convert.ToChar(strBuf.Substring(i, 1))))
+            ' Each character is written as one byte; a character above 255 is written
+            ' as "?".
+            Dim code As Integer = AscW(strBuf.Chars(i))
+            If code > 255 Then code = AscW("?"c)
+            logFile.WriteByte(Convert.ToByte(code))
         Next
-        logFile.WriteByte(10)
         logFile.WriteByte(13)
+        logFile.WriteByte(10)
     End Sub
 
     Public Sub Close()
