@@ -169,7 +169,7 @@ Public Class AssignTest
         End Get
         Set(ByVal Value As Decimal)
             m_sOpenBookGoal = Value
-            Save()
+            DoAutoSave()
         End Set
     End Property
 
