@@ -157,7 +157,7 @@ Public Class AModule
         End If
         If row.Item("CurrentModuleVer") Is DBNull.Value Then
             Me.CurrentModuleVersion = _defVer.Clone
-            row.Item("CurrentModuleVer") = Me.CurrentModuleVersion
+            row.Item("CurrentModuleVer") = Me.CurrentModuleVersion.Val
         End If
     End Sub
 
@@ -206,6 +206,7 @@ Public Class ModuleVerList
             If modVer.CategoryIds.Contains(catId) Then
                 Dim dr As DataRow = Table.DataSet.Tables(0).NewRow
                 modVer.GetDataRowFromProperties(dr)
+                Table.DataSet.Tables(0).Rows.Add(dr)
                 _objList.Add(modVer)
                 Table.DataSet.AcceptChanges()
             End If
