@@ -179,7 +179,7 @@ Public Class ModuleVer
     Public Sub New(ByVal modName As String, ByVal tbl As ClientTableModuleVer)
         MyBase.New()
         Me._tbl = tbl
-        Me._tbl = ModuleVer.All.ModuleTable
+        If Me._tbl Is Nothing Then Me._tbl = ModuleVer.All.ModuleTable
 
         InitNew(modName)
 
