@@ -209,8 +209,8 @@ Public Class Test
             row("TestId") = TestId
         End If
         If row("CurrentTestVer") Is DBNull.Value Then
-            CurrentTestVersion = _defVer
-            row("CurrentTestVer") = CurrentTestVersion
+            _ver.Val = _defVer.Val
+            row("CurrentTestVer") = _ver.Val
         End If
     End Sub
 
