@@ -94,7 +94,7 @@ Public Class TestModuleList
             Throw New ArgumentNullException("key", "Can't be null")
         End If
         If key.IsEmpty Then
-            Throw New ArgumentException("key", "Can't be empty")
+            Throw New ArgumentException("Can't be empty", "key")
         End If
 
         For Each mdl As ModuleVer In Me
