@@ -870,25 +870,26 @@ Public Class TestVer
         ' no archive.
         If isValidate Then Verify()
         SaveToXML(exppath)
-        Dim z As New nsoftware.IPWorksZip.Zip
-        Dim tempZipName As String = Path.Combine(exppath, ArchiveFileName)
+        Using z As New nsoftware.IPWorksZip.Zip
+            Dim tempZipName As String = Path.Combine(exppath, ArchiveFileName)
 
-        z.ArchiveFile = tempZipName
-        z.RecurseSubdirectories = False
-        z.IncludeFiles(Path.Combine(exppath, "test.xml"))
+            z.ArchiveFile = tempZipName
+            z.RecurseSubdirectories = False
+            z.IncludeFiles(Path.Combine(exppath, "test.xml"))
 
-        Dim mdl As ModuleVer
-        For Each mdl In Modules()
-            'then module
-            mdl.Export(exppath, isValidate)
-            z.IncludeFiles(Path.Combine(exppath, mdl.ArchiveFileName))
-        Next
+            Dim mdl As ModuleVer
+            For Each mdl In Modules()
+                'then module
+                mdl.Export(exppath, isValidate)
+                z.IncludeFiles(Path.Combine(exppath, mdl.ArchiveFileName))
+            Next
 
-        ' An existing archive with the same name is replaced. The test.xml and module archives
-        ' stay in the folder afterwards.
-        If File.Exists(tempZipName) Then File.Delete(tempZipName)
-        z.Compress()
-        Return z.ArchiveFile
+            ' An existing archive with the same name is replaced. The test.xml and module archives
+            ' stay in the folder afterwards.
+            If File.Exists(tempZipName) Then File.Delete(tempZipName)
+            z.Compress()
+            Return z.ArchiveFile
+        End Using
     End Function
 
     Public Function Export(Optional ByVal isVerify As Boolean = True) As String
