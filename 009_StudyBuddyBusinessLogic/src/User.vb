@@ -138,6 +138,15 @@ Public Class User
     Set(ByVal Value As Security)
       m_lSecurityCode = Value
       DoAutoSave()
+      If Not (_teachers Is Nothing) Then
+        If Value = Security.Teacher Then
+          If Not _teachers.Contains(Me) Then
+            _teachers.Add(Me)
+          End If
+        ElseIf _teachers.Contains(Me) Then
+          _teachers.Remove(Me)
+        End If
+      End If
     End Set
   End Property
 
