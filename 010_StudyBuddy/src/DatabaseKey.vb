@@ -20,7 +20,7 @@ Public MustInherit Class Key
 
         ' Both runtime types must match, so an IdKey and a GuidKey are never equal even when their
         ' text is the same.
-        Return (Me.GetType() Is obj.GetType() And _
+        Return (Not obj Is Nothing AndAlso Me.GetType() Is obj.GetType() AndAlso _
             Me.ToString().Equals(obj.ToString()))
     End Function
 
@@ -111,6 +111,7 @@ Public Class IdKey
     Private Sub Init()
 
         Init("Id", "=", -1)
+        SetEmpty(True)
     End Sub
 
     Public Sub New()
@@ -152,8 +153,8 @@ Public Class IdKey
     End Function
 
     Public Overrides Sub Clear()
-        SetEmpty(True)
         Me.Id = -1
+        SetEmpty(True)
     End Sub
 
     Public Overrides Function Clone() As Key
@@ -235,8 +236,8 @@ Public Class GuidKey
     End Function
 
     Public Overrides Sub Clear()
-        SetEmpty(True)
         Me.Guid = Guid.Empty
+        SetEmpty(True)
     End Sub
 
     Public Overrides Function Clone() As Key
