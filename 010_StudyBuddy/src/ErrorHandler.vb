@@ -102,7 +102,7 @@ Public Class ErrorHandler
 
             ' The subject reads "<AppName> Error", and the body is the full text from
             ' GetErrorString.
-            process.FileName = ("mailto:" + SupportEMail) & "?Subject=" & AppName & " Error&Body=" & GetErrorString(ex, info)
+            process.FileName = ("mailto:" + SupportEMail) & "?Subject=" & Uri.EscapeDataString(AppName & " Error") & "&Body=" & Uri.EscapeDataString(GetErrorString(ex, info))
             'Diagnostics.Process.Start() is a shared method so no need for instantiation.  Start accepts 4 types of args.  In this case we pass it a configured ProcessStartInfo object.
             Dim message As Diagnostics.Process = Diagnostics.Process.Start(process)
             done = True
@@ -117,9 +117,10 @@ Public Class ErrorHandler
     End Sub
 
     Public Shared Sub ShowError(ByVal ex As Exception, ByVal owner As Form, ByVal info As String)
-        Dim ef As New ErrorForm
-        ef.ErrorText = GetErrorString(ex, info)
-        ef.ShowDialog(owner)
+        Using ef As New ErrorForm
+            ef.ErrorText = GetErrorString(ex, info)
+            ef.ShowDialog(owner)
+        End Using
     End Sub
 
     Public Shared ReadOnly Property CompanyName() As String
