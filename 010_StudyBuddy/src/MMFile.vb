@@ -110,7 +110,7 @@ Public Class MMFile
 
     ''' <summary>
     ''' File-dialog filter in "display|pattern" form, e.g. "Video Files
-    ''' (.asf;.wmv;.avi)|.asf;.wmv;.avi".
+    ''' (.asf;.wmv;.avi)|*.asf;*.wmv;*.avi".
     ''' </summary>
     Public ReadOnly Property Filter() As String
         Get
@@ -120,7 +120,7 @@ Public Class MMFile
             builder.Append(" (")
             builder.Append(ext)
             builder.Append(")|")
-            builder.Append(ext)
+            builder.Append("*" & ext.Replace(";", ";*"))
             Return builder.ToString
         End Get
     End Property
