@@ -113,6 +113,7 @@ Public Class StudyBuddyForm
             End If
         End If
 
+        Dim wasIgnoring As Boolean = _isIgnoreIndexChanged
         Try
             ' Selection changes raised while the base handles WM_NOTIFY are marked as ignored.
             ' MarkSelections then lets a subclass restore its selections.
@@ -126,8 +127,8 @@ Public Class StudyBuddyForm
                 Me.MarkSelections()
             End If
         Finally
-            ' The Finally clears the flag even if the base handler throws.
-            Me.IsIgnoreIndexChanged = False
+            ' The Finally restores the flag even if the base handler throws.
+            Me.IsIgnoreIndexChanged = wasIgnoring
         End Try
     End Sub
 
