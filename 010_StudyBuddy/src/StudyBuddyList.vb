@@ -86,10 +86,15 @@ Public Class StudyBuddyList
     End Function
 
     Public Sub Insert(ByVal index As Integer, ByVal value As Object) Implements ISortableList.Insert
-        _list.Insert(index, value)
         ' Unlike Add, there is no duplicate check. Hashtable.Add throws ArgumentException if the
         ' hash code is already present.
         _map.Add(value.GetHashCode(), value)
+        Try
+            _list.Insert(index, value)
+        Catch
+            _map.Remove(value.GetHashCode())
+            Throw
+        End Try
     End Sub
 
     Public ReadOnly Property IsFixedSize() As Boolean Implements ISortableList.IsFixedSize
@@ -111,11 +116,16 @@ Public Class StudyBuddyList
         Set(ByVal Value As Object)
             'assumes value being indexed has same hashcode as value being replaced
             Dim old As Object = _list.Item(index)
-            _list.Item(index) = Value
             ' The old entry is removed before adding, so a replacement with the same hash code
             ' does not collide.
             _map.Remove(old.GetHashCode())
-            _map.Add(Value.GetHashCode(), Value)
+            Try
+                _map.Add(Value.GetHashCode(), Value)
+            Catch
+                _map.Add(old.GetHashCode(), old)
+                Throw
+            End Try
+            _list.Item(index) = Value
         End Set
     End Property
 
