@@ -80,8 +80,9 @@ Public MustInherit Class StudyBuddyPairList
         ''' other side.
         ''' </summary>
         Public Function Add(ByVal value As Object) As Integer Implements ISortableList.Add
-            List.Add(value)
+            Dim index As Integer = List.Add(value)
             Other.List.Add(Parent.GetPartner(value))
+            Return index
         End Function
 
         Public Sub Clear() Implements ISortableList.Clear
@@ -139,11 +140,19 @@ Public MustInherit Class StudyBuddyPairList
 #End Region
 
         ''' <summary>
-        ''' This sorts only this side. Other keeps its order, so pairing by position no longer holds
+        ''' This sorts this side, and Other is reordered to match, so pairing by position still holds
         ''' afterwards.
         ''' </summary>
         Public Sub Sort() Implements ISortableList.Sort
+            Dim pairs As New System.Collections.Hashtable
+            For i As Integer = 0 To List.Count - 1
+                pairs(List.Item(i)) = Other.List.Item(i)
+            Next
             List.Sort()
+            Other.List.Clear()
+            For Each item As Object In List
+                Other.List.Add(pairs(item))
+            Next
         End Sub
     End Class
 
