@@ -62,7 +62,7 @@ Public Class TestColumnList
     ''' </summary>
     Public Function Remove(ByVal index As Integer) As Object
         'We remove an existing persistable data object from the list
-        TestColumnCollection.Remove(index)
+        TestColumnCollection.Remove(index + 1)
     End Function
 
     ''' <summary>
