@@ -173,8 +173,8 @@ End Class
     End Function
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
-        ' Only Val is compared. Passing Nothing throws instead of returning False.
-        If obj.GetType() Is GetType(Version) Then
+        ' Only Val is compared. Passing Nothing returns False.
+        If obj IsNot Nothing AndAlso obj.GetType() Is GetType(Version) Then
             Dim v As Version = DirectCast(obj, Version)
             Return v.Val = Val
         Else
