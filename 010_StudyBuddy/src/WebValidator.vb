@@ -41,6 +41,7 @@ Public Class WebValidator
 
                         ' Any 2xx counts as success, e.g. 204 gives "204", which starts with "2".
                         r = (a = 200) Or c.Substring(0, 1) = "2"
+                        resp.Close()
                     Catch ex As System.Net.WebException
                         ErrorHandler.LogError(String.Format("Error '{0}' getting {1}.", ex.Message, s), "Error")
                         r = False
