@@ -23,12 +23,13 @@ Public Class ClientTableUser
         Dim Id As Integer = 0
         ' @@IDENTITY gives the last identity value created on this connection, so it must run on
         ' Conn straight after the insert.
-        Dim Scmd As New OleDbCommand("SELECT @@IDENTITY", Conn)
 
         ' Updates and deletes keep their existing UserId. Only inserts need the new value.
         If args.StatementType = StatementType.Insert Then
             ' Get Last Autoincrement Id
-            Id = Scmd.ExecuteScalar
+            Using Scmd As New OleDbCommand("SELECT @@IDENTITY", Conn)
+                Id = Scmd.ExecuteScalar
+            End Using
             ' Add Id to Row Object (Table is bound to this row so no need to update table as well)
             args.Row("UserId") = Id
             ' Accept these changes on the DataSet as they have been made to the database,

@@ -52,6 +52,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
+        Inherits System.ComponentModel.Component
         Public Property Connection As OleDbConnection
         Public Property CommandType As CommandType = CommandType.Text
         Public Property CommandText As String
