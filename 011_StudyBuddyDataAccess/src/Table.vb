@@ -362,7 +362,7 @@ Public MustInherit Class Table
         Fill()
         Dim row As DataRow
         ' Only the first table of the DataSet is used.
-        For Each row In DataSet.Tables(0).Rows
+        For Each row In DataSet.Tables(0).Select()
             row.Delete()
 
         Next
