@@ -1225,6 +1225,7 @@ Public Class fclsMain
             Dim img As Image = picQuestion.Image
             Dim frmImage As New fclsPicture(img)
             frmImage.ShowDialog()
+            frmImage.Dispose()
             frmImage = Nothing
         Catch objException As Exception
             HandleError(objException, "Error")
