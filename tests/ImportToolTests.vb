@@ -14,7 +14,7 @@ Public Class ImportToolTests
         Dim hadDownloads As Boolean = IO.Directory.Exists(Downloads)
         IO.Directory.CreateDirectory(Units)
         IO.File.Copy(zip, IO.Path.Combine(Units, IO.Path.GetFileName(zip)))
-        IO.File.WriteAllText(Ini, "/ units to import" & vbCrLf & "PATH=Units" & vbCrLf)
+        IO.File.WriteAllText(Ini, "/ units to import" & vbCrLf & vbCrLf & "PATH=Units" & vbCrLf)
         Try
             BusinessLogicTests.Fresh(AddressOf RunTool)
             Dim text As String = IO.File.ReadAllText(Log)

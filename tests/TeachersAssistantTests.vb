@@ -8,6 +8,7 @@ Public Class TeachersAssistantTests
     Private Shared Problems As New List(Of String)
     Private Shared Worked As New List(Of Form)
     Private Shared Waits As Integer
+    Private Shared ReopenedOrganization As String
 
     Friend Shared Function Find(ByVal f As Control, ByVal name As String) As Control
         Return f.Controls.Find(name, True)(0)
@@ -91,13 +92,15 @@ Public Class TeachersAssistantTests
     End Sub
 
     ' Posted, so that the timer goes on ticking while the clicks' dialogs are open. A new topic is
-    ' filled in as Planets; Planets, opened again, is deleted.
+    ' filled in as Planets of the School organization; Planets, opened again, is deleted.
     Private Shared Sub FillTopic(ByVal f As Form)
         If Find(f, "txtModuleName").Text = "Planets" Then
+            ReopenedOrganization = Find(f, "cboOrganization").Text
             Click(f, "btnDelete")
             Return
         End If
         Enter(f, "txtModuleName", "Planets")
+        Pick(f, "cboOrganization", "School")
         Click(f, "btnLoadDefaultPicture")
         Click(f, "btnDone")
     End Sub
@@ -122,11 +125,12 @@ Public Class TeachersAssistantTests
         BusinessLogicTests.Fresh(AddressOf BuildAndVerify)
     End Sub
 
-    ' The builder with a new topic, Planets, made in its first category (the one the unit creator
-    ' lists first), and the topic's new question shown.
+    ' The builder, which shows the steps of making a topic, with a new topic, Planets, made in its
+    ' first category (the one the unit creator lists first), and the topic's new question shown.
     Private Shared Function BuilderWithQuestion() As fclsBuilder
         Click(Assistant(), "btnBuilder")
         Dim builder As fclsBuilder = Opened(Of fclsBuilder)()
+        Assert.Contains("Steps to create a Topic:", Find(builder, "Message").Text)
         MenuClick(builder, "Topic/Create")
         CType(Find(builder, "lboModule"), ListBox).SelectedIndex = 0
         MenuClick(builder, "Question/Add")
@@ -192,11 +196,12 @@ Public Class TeachersAssistantTests
 
     ' Topic > Edit > Delete, OK to both message boxes: the topic is gone from the list and the file,
     ' the answer editor no longer shows its question, and the builder then closes back to the
-    ' assistant.
+    ' assistant. The topic kept its organization when opened again.
     Private Shared Sub DeleteTopic()
         Dim builder As fclsBuilder = BuilderWithQuestion()
         MenuClick(builder, "Topic/Edit")
         Assert.Equal({"Confirm Delete", "Planets Deleted"}, Captions)
+        Assert.Equal("School", ReopenedOrganization)
         Assert.True(builder.Visible)
         Assert.Empty(CType(Find(builder, "lboModule"), ListBox).Items)
         Assert.False(Find(builder, "txtAnswer").Visible)
@@ -227,9 +232,21 @@ Public Class TeachersAssistantTests
         Click(users, "btnDelUser")
         Assert.Equal({"Verify Delete"}, Captions)
         Assert.Equal("amy", Find(users, "txtUsername").Text)
+        ' Of two new users the second is shown; Done with its e-mail blank and a valid zip code
+        ' keeps the form open. NewStudent, made a teacher, is then listed among the teachers.
+        Click(users, "btnAddUser")
+        Click(users, "btnAddUser")
+        Assert.Equal("NewStudent1", Find(users, "txtUsername").Text)
+        Enter(users, "txtZip", "12345")
+        Find(users, "btnReturn").Focus()
+        Click(users, "btnReturn")
+        Assert.True(users.Visible)
+        Pick(users, "cboUsers", "NewStudent")
+        CType(Find(users, "chkTeacher"), CheckBox).Checked = True
 
         Click(main, "btnAssign")
         Dim assign As fclsAssign = Opened(Of fclsAssign)()
+        Assert.NotEqual(-1, CType(Find(assign, "cboTeacher"), ComboBox).FindStringExact("NewStudent"))
         Pick(assign, "cboUsers", "amy")
         Pick(assign, "cboTeacher", "teacher")
         Pick(assign, "cboTests", "Solar system")
