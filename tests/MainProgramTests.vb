@@ -123,7 +123,7 @@ Public Class MainProgramTests
         Assert.Equal(DialogResult.OK, f.DialogResult)
     End Sub
 
-    ' Issue 13: with a local SMTP server (Debian's python3-aiosmtpd on port 25, where SmtpServer
+    ' With a local SMTP server (Debian's python3-aiosmtpd on port 25, where SmtpServer
     ' points), the finished topic's report card reaches the teacher.
     <Fact>
     Public Sub FinishedTopicIsMailedToTheTeacher()
