@@ -38,25 +38,25 @@ Public Class TestRegionList
   End Property
 
   Protected Overrides Function FindDataRowByObject(ByVal obj As Object) As Data.DataRow
-    Dim testType As NewRegion = obj
+    Dim testRegion As NewRegion = obj
     Return TestRegionTable.TestRegionDataSet._Table.FindByTestIdTestVerRegionId( _
-      TestKey.Guid, TestKey.Ver.Val, testType.Id)
+      TestKey.Guid, TestKey.Ver.Val, testRegion.Id)
   End Function
 
   Protected Overrides Sub GetDataRowFromProperties(ByVal obj As Object, ByVal row As Data.DataRow)
-    Dim testType As NewRegion = obj
-    Dim typeRow As ClientDbTestRegion._TableRow = row
+    Dim testRegion As NewRegion = obj
+    Dim regionRow As ClientDbTestRegion._TableRow = row
 
-    typeRow.TestId = TestKey.TestId
-    typeRow.TestVer = TestKey.TestVerVal
-    typeRow.RegionId = testType.Id
+    regionRow.TestId = TestKey.TestId
+    regionRow.TestVer = TestKey.TestVerVal
+    regionRow.RegionId = testRegion.Id
   End Sub
 
   Protected Overrides Function GetObjectFromDataRow(ByVal row As Data.DataRow) As Object
-    Dim typeRow As ClientDbTestRegion._TableRow = row
-    Dim type As NewRegion = NewRegion.GetById(typeRow.RegionId)
+    Dim regionRow As ClientDbTestRegion._TableRow = row
+    Dim testRegion As NewRegion = NewRegion.GetById(regionRow.RegionId)
 
-    Return type
+    Return testRegion
   End Function
 #End Region
 
@@ -64,8 +64,8 @@ Public Class TestRegionList
     If obj.GetType Is GetType(Integer) Then
       Return NewRegion.GetById(obj)
     Else
-      Dim type As NewRegion = obj
-      Return type.Id
+      Dim testRegion As NewRegion = obj
+      Return testRegion.Id
     End If
 
   End Function
