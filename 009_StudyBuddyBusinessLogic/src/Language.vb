@@ -126,8 +126,8 @@ Public Class LanguageList
         If obj.GetType() Is GetType(Integer) Then
             Return Language.GetById(obj)
         Else
-            Dim Level As Language = obj
-            Return Level.Id
+            Dim lang As Language = obj
+            Return lang.Id
         End If
     End Function
 
