@@ -107,7 +107,7 @@ Public Class fclsAssign
 
     End Sub
 
-    Public Sub fclsUsersScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub fclsAssign_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
             ' The title and labels are rebuilt from AppName, TestName and ModuleName, replacing
