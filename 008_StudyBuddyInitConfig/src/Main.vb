@@ -4,12 +4,12 @@ Module Main
     ''' </summary>
     <STAThread()>
     Function Main() As Integer
-        Dim StupWiz As New IxvoRia.SharedLibrary.fclsSetupWizard
+        Dim setupWizard As New IxvoRia.SharedLibrary.fclsSetupWizard
 
         ' Blocks until the wizard form closes.
-        Application.Run(StupWiz)
+        Application.Run(setupWizard)
         ' Any result other than OK yields -1.
-        If StupWiz.DialogResult = DialogResult.OK Then
+        If setupWizard.DialogResult = DialogResult.OK Then
             Return 0
         Else
             Return -1
