@@ -35,9 +35,9 @@ Public Class MMFile
         "bitmap", "Bitmap Files", arBitmap)
 
     ' Instance variables
-    Private k As String
-    Private n As String
-    Private t As New StringCollection()
+    Private _key As String
+    Private _name As String
+    Private _types As New StringCollection()
 
     ' Private constructors
     Private Sub New(ByVal key As String, ByVal name As String, _
@@ -52,35 +52,35 @@ Public Class MMFile
 
     Private Sub Init(ByVal key As String, ByVal name As String, _
                      ByVal types As String())
-        k = key
-        n = name
-        t.AddRange(types)
+        _key = key
+        _name = name
+        _types.AddRange(types)
     End Sub
 
     Private Sub Init(ByVal key As String, ByVal name As String, _
                      ByVal types As StringCollection)
-        k = key
-        n = name
+        _key = key
+        _name = name
         Dim type As String
         Dim [enum] As StringEnumerator = types.GetEnumerator()
         While [enum].MoveNext()
             type = [enum].Current
-            t.Add(type)
+            _types.Add(type)
         End While
     End Sub
 
     Public ReadOnly Property Key() As String
         Get
-            Return k
+            Return _key
         End Get
     End Property
 
     Public Property Name() As String
         Get
-            Return n
+            Return _name
         End Get
         Set(ByVal Value As String)
-            n = Value
+            _name = Value
         End Set
     End Property
 
@@ -88,7 +88,7 @@ Public Class MMFile
     ''' Exact, case-sensitive lookup. Pass a lower-cased extension with its dot, as Ext returns.
     ''' </summary>
     Public Function Contains(ByVal s As String) As Boolean
-        Return t.Contains(s)
+        Return _types.Contains(s)
     End Function
 
     ''' <summary>
@@ -98,7 +98,7 @@ Public Class MMFile
         Get
             Dim builder As New StringBuilder
             Dim type As String
-            Dim [enum] As StringEnumerator = t.GetEnumerator()
+            Dim [enum] As StringEnumerator = _types.GetEnumerator()
             While [enum].MoveNext()
                 type = [enum].Current
                 If builder.Length > 0 Then builder.Append(";")
