@@ -104,7 +104,7 @@ Public Class ErrorHandler
             ' GetErrorString.
             process.FileName = ("mailto:" + SupportEMail) & "?Subject=" & Uri.EscapeDataString(AppName & " Error") & "&Body=" & Uri.EscapeDataString(GetErrorString(ex, info))
             'Diagnostics.Process.Start() is a shared method so no need for instantiation.  Start accepts 4 types of args.  In this case we pass it a configured ProcessStartInfo object.
-            Dim message As Diagnostics.Process = Diagnostics.Process.Start(process)
+            Diagnostics.Process.Start(process)
             done = True
         Catch e As Exception
             done = False
