@@ -484,7 +484,6 @@ Public Class TestVer
         End Set
     End Property
 
-    Private m_iNameCount As String
     Public ReadOnly Property NameCount() As String
         Get
             Return m_sTestName & " (" & NumberOfQuestions & ")"

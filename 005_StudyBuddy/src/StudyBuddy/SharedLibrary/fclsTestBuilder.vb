@@ -31,7 +31,6 @@ Public Class fclsTestBuilder
     ''' currentTest follows the combo selection, and all edit handlers write through it.
     ''' </summary>
     Private currentTest As TestVer
-    Private selval As String
     ''' <summary>
     ''' Together, lboDragSource, mdlDrag and rcDrag describe a pending drag. An empty rcDrag and a
     ''' lboDragSource of Nothing mean no drag is pending.

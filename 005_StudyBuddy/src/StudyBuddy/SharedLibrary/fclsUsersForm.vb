@@ -8,7 +8,6 @@ Public Class fclsUsersForm
 #Region " Code Added by Windows Form Designer "
 
     Private currentUser As User
-    Private cmblist As UserList
 
 #End Region
 
