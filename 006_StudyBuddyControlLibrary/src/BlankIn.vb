@@ -17,18 +17,7 @@ Public Class BlankIn
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
-        If DesignMode() Then
-            modName = "Unit"
-        Else
-            modName = StudyBuddyResources.Resources.ModuleName
-        End If
-        'Initialize Message
-        Message.Text = "No " + modName + " or Question selected." & vbNewLine & vbNewLine
-        Message.Text = Message.Text + "Steps to create a " + modName + ":" & vbNewLine
-        Message.Text = Message.Text + "1. Select or Add " + modName + vbNewLine
-        Message.Text = Message.Text + "2. Select or Add Question" & vbNewLine
-        Message.Text = Message.Text + "3. Select Question Type" & vbNewLine
-        Message.Text = Message.Text + "4. Add Answers and Hints" & vbNewLine
+        InitMessage()
     End Sub
 
     Public Sub New(ByVal topCtrl As AnswerControlIn)
@@ -38,6 +27,13 @@ Public Class BlankIn
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        InitMessage()
+    End Sub
+
+    ''' <summary>
+    ''' Both constructors fill the message with the steps, named for the module.
+    ''' </summary>
+    Private Sub InitMessage()
         If DesignMode() Then
             ' The designer gets the fixed name Unit. At run time the name comes from the shared
             ' resources.
@@ -45,7 +41,7 @@ Public Class BlankIn
         Else
             modName = StudyBuddyResources.Resources.ModuleName
         End If
-
+        'Initialize Message
         Message.Text = "No " + modName + " or Question selected." & vbNewLine & vbNewLine
         Message.Text = Message.Text + "Steps to create a " + modName + ":" & vbNewLine
         Message.Text = Message.Text + "1. Select or Add " + modName + vbNewLine
