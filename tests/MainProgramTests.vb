@@ -82,9 +82,10 @@ Public Class MainProgramTests
         Return student
     End Function
 
-    ' Picks the answer with this text on the question shown and submits it.
+    ' Picks the answer with this text on the question shown, the only answer control on the form,
+    ' and submits it.
     Friend Shared Sub Answer(ByVal main As fclsMain, ByVal text As String)
-        Dim choices As MultipleChoiceOut = main.Controls.OfType(Of MultipleChoiceOut)().First()
+        Dim choices As MultipleChoiceOut = main.Controls.OfType(Of MultipleChoiceOut)().Single()
         choices.Controls.OfType(Of RadioButton)().First(Function(r) r.Text = text).Checked = True
         Click(Find(main, "lblSubmit"))
     End Sub

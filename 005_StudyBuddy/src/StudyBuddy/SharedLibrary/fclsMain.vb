@@ -1014,10 +1014,11 @@ Public Class fclsMain
 
     ''' <summary>
     ''' A new answer control is built for each question according to its type and placed just below
-    ''' the question text.
+    ''' the question text. The previous question's control is disposed, which takes it off the form.
     ''' </summary>
     Private Sub DisplayAnswer()
         Try
+            If Not m_AnswerControl Is Nothing Then m_AnswerControl.Dispose()
             Select Case CurrentQuestion.Type
                 Case Question.QuestionType.MultipleChoice
                     m_AnswerControl = New MultipleChoiceOut
