@@ -261,6 +261,11 @@ Public Class TeachersAssistantTests
         Assert.Equal("7", Find(assign, "txtAsk").Text)
         row = Assert.Single(New ClientTableTestAssign(amy.Id).TestAssignDataSet._Table.Rows)
         Assert.Equal(7S, row.NbrToAsk)
+        ' A negative count is not stored, nor one too large for an integer.
+        Enter(assign, "txtAsk", "-3")
+        Enter(assign, "txtAsk", "99999999999")
+        row = Assert.Single(New ClientTableTestAssign(amy.Id).TestAssignDataSet._Table.Rows)
+        Assert.Equal(7S, row.NbrToAsk)
     End Sub
 
     ' The teacher "teacher" (password "secret"), user 1, in the user file as the setup wizard leaves it.

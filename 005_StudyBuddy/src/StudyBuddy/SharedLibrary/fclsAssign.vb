@@ -402,16 +402,20 @@ Public Class fclsAssign
     'out:       None.
     '************************************************************** 
     Private Sub txtAsk_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAsk.Validated
-        If (Trim(txtAsk.Text).Length > 0) AndAlso IsNumeric(txtAsk.Text) AndAlso _
-           Not TestAssignment Is Nothing Then
-            'If the Ask Value was Modified.
-            If (CDbl(txtAsk.Text) <> TestAssignment.NumberToAsk) Then
-                ' The compare is on Double but the store is CInt, which rounds halves to even.
-                ' "2.5" stores 2 and "3.5" stores 4. "2.4" differs from 2, is still written, and
-                ' stores 2.
-                TestAssignment.NumberToAsk = CInt(txtAsk.Text)
+        Try
+            If (Trim(txtAsk.Text).Length > 0) AndAlso IsNumeric(txtAsk.Text) AndAlso Val(txtAsk.Text) >= 0 AndAlso _
+               Not TestAssignment Is Nothing Then
+                'If the Ask Value was Modified.
+                If (CDbl(txtAsk.Text) <> TestAssignment.NumberToAsk) Then
+                    ' The compare is on Double but the store is CInt, which rounds halves to even.
+                    ' "2.5" stores 2 and "3.5" stores 4. "2.4" differs from 2, is still written, and
+                    ' stores 2.
+                    TestAssignment.NumberToAsk = CInt(txtAsk.Text)
+                End If
             End If
-        End If
+        Catch ex As Exception
+            HandleError(ex, "Error")
+        End Try
     End Sub
 
     '**************************************************************
@@ -421,14 +425,18 @@ Public Class fclsAssign
     'out:       None.
     '************************************************************** 
     Private Sub txtSleep_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSleep.Validated
-        If (Trim(txtSleep.Text).Length > 0) AndAlso IsNumeric(txtSleep.Text) AndAlso _
-            Not TestAssignment Is Nothing Then
-            'If the Sleep Time was Modified.
-            If CDbl(txtSleep.Text) <> TestAssignment.Delay Then
-                ' CLng rounds the same way as CInt. "1.5" stores 2 and "2.5" stores 2.
-                TestAssignment.Delay = CLng(txtSleep.Text)
+        Try
+            If (Trim(txtSleep.Text).Length > 0) AndAlso IsNumeric(txtSleep.Text) AndAlso Val(txtSleep.Text) >= 0 AndAlso _
+                Not TestAssignment Is Nothing Then
+                'If the Sleep Time was Modified.
+                If CDbl(txtSleep.Text) <> TestAssignment.Delay Then
+                    ' CLng rounds the same way as CInt. "1.5" stores 2 and "2.5" stores 2.
+                    TestAssignment.Delay = CLng(txtSleep.Text)
+                End If
             End If
-        End If
+        Catch ex As Exception
+            HandleError(ex, "Error")
+        End Try
     End Sub
 
     '**************************************************************
@@ -665,8 +673,8 @@ Public Class fclsAssign
     'out:       None.
     '************************************************************** 
     Private Sub txtAsk_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAsk.Leave
-        ' The below-zero check lives only in the _Validate functions. The _Validated handlers
-        ' store any numeric text.
+        ' The _Validate functions show the messages. The _Validated handlers store numeric text
+        ' that is not below zero.
         txtAsk_Validate()
     End Sub
 
