@@ -88,6 +88,44 @@ Public Class StudentToolsTests
     End Sub
 
     <Fact>
+    Public Sub HintsAtMidTermCostTheirShare()
+        BusinessLogicTests.Fresh(AddressOf MidTermHints)
+    End Sub
+
+    ' Question 1 has one text hint and an audio hint in the topic's audio folder, so each costs
+    ' half; question 2 has only a video hint, which is not counted, so no cost is shown.
+    Private Shared Sub MidTermHints()
+        Dim mdl As ModuleVer = Topic(2, 2, 0)
+        User.CurrentUser.AssignedTest.Level = ExamLevel.MidTerm
+        For Each name As String In {"rings.wav", "rings.avi"}
+            IO.File.WriteAllText(IO.Path.Combine(IO.Path.GetTempPath(), name), "")
+        Next
+        mdl.CopyFile(IO.Path.Combine(IO.Path.GetTempPath(), "rings.wav"), ModuleVer.AudioPath)
+        mdl.CopyFile(IO.Path.Combine(IO.Path.GetTempPath(), "rings.avi"), ModuleVer.VideoPath)
+        mdl.Questions(0).TextHint1 = "It has rings."
+        mdl.Questions(0).AudioHint = "rings.wav"
+        mdl.Questions(1).VideoHint = "rings.avi"
+        mdl.Save()
+        Dim main As fclsMain = Open()
+        Closer.Stop()
+        MainProgramTests.Click(MainProgramTests.Find(main, "lblHint"))
+        Dim hint As fclsHintSelection = Application.OpenForms.OfType(Of fclsHintSelection)().Single()
+        Assert.Equal("WARNING: Point Reduction per Hint: 50%", MainProgramTests.Find(hint, "lblPenaltyWarning").Text)
+        For i As Integer = 1 To 3
+            MainProgramTests.Click(MainProgramTests.Find(hint, "lblTextHint"))
+        Next
+        Assert.Equal(0.5D, main.PointValue)
+        MainProgramTests.Click(MainProgramTests.Find(hint, "lblTitle"))
+        Closer.Start()
+        MainProgramTests.Answer(main, "right 1")
+        Closer.Stop()
+        MainProgramTests.Click(MainProgramTests.Find(main, "lblHint"))
+        Assert.True(hint.Visible)
+        Assert.False(MainProgramTests.Find(hint, "lblPenaltyWarning").Visible)
+        main.Close()
+    End Sub
+
+    <Fact>
     Public Sub BoughtTimeLastsOneBatch()
         BusinessLogicTests.Fresh(AddressOf BuyTime)
     End Sub

@@ -118,7 +118,7 @@ Public Class fclsHintSelection
         If CurrentQuestion.TextHint2.Length > 0 Then m_iNbrOfHints = m_iNbrOfHints + 1
         If CurrentQuestion.TextHint3.Length > 0 Then m_iNbrOfHints = m_iNbrOfHints + 1
         If CurrentQuestion.AudioHint.Length > 0 Then
-            If IO.File.Exists(CurrentQuestion.AudioHint) Then m_iNbrOfHints = m_iNbrOfHints + 1
+            If IO.File.Exists(CurrentModule.GetAudioFilePath(CurrentQuestion.AudioHint)) Then m_iNbrOfHints = m_iNbrOfHints + 1
         End If
         picPictureHint.Visible = False
         If HasPictureHint Then m_iNbrOfHints = m_iNbrOfHints + 1
@@ -149,9 +149,10 @@ Public Class fclsHintSelection
         ' mid-action. Finally turns the timer back on even after an error.
         TimerClose.Enabled = False
         Try
-            ' Text hints are capped at three. Each accepted click reveals the next hint through
-            ' ShowTextHints.
-            If HintsTaken < 3 Then
+            ' Text hints are capped at three, and a click is taken only while a slot not yet shown
+            ' holds a hint. Each accepted click reveals the next hint through ShowTextHints.
+            Dim hints() As String = {CurrentQuestion.TextHint1, CurrentQuestion.TextHint2, CurrentQuestion.TextHint3}
+            If HintsTaken < 3 AndAlso String.Join("", hints, HintsTaken, 3 - HintsTaken).Length > 0 Then
                 _hintsTaken = _hintsTaken + 1
                 ReducePointValue()
                 ShowTextHints()
@@ -224,12 +225,11 @@ Public Class fclsHintSelection
     End Sub
 
     Private Sub CalculateHintPenalty()
-        ' Practice tests never lose points and hide both point labels. A multiplier of 0 or less
-        ' does the same.
-        If Not Exam.TestLevel = BusinessLogic.ExamLevel.OpenBook And m_dHintsMultiplier > 0 Then
+        ' Practice tests never lose points and hide both point labels. A multiplier of 0 or less,
+        ' or no counted hint, does the same.
+        If Not Exam.TestLevel = BusinessLogic.ExamLevel.OpenBook And m_dHintsMultiplier > 0 And m_iNbrOfHints > 0 Then
             ' The share is 1 divided by the hint count, rounded to two places: with 3 hints each
-            ' one costs 0.33, with 7 hints each one costs 0.14. With a count of 0, the division
-            ' gives Double infinity rather than raising an error.
+            ' one costs 0.33, with 7 hints each one costs 0.14.
             m_dPenaltyValue = Math.Round(1 / m_iNbrOfHints, 2)
             lblPenaltyWarning.Visible = True
             lblPointValue.Visible = True
