@@ -626,10 +626,11 @@ Public Class fclsMain
             mtoMail.Subject = subj
             mtoMail.BodyFormat = MailFormat.Html
             mtoMail.Body = msg
-            ' These CDO fields make the send use basic SMTP authentication with the given account.
+            ' These CDO fields make the send use basic SMTP authentication with the account that the
+            ' SmtpUserName and SmtpPassword settings name.
             mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/smtpauthenticate") = 1
-            mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/sendusername") = "SMTP_USERNAME"
-            mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/sendpassword") = "SMTP_PASSWORD"
+            mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/sendusername") = ConfigurationSettings.AppSettings("SmtpUserName")
+            mtoMail.Fields("http://schemas.microsoft.com/cdo/configuration/sendpassword") = ConfigurationSettings.AppSettings("SmtpPassword")
             Try
                 SmtpMail.SmtpServer = ConfigurationSettings.AppSettings("SmtpServer")
                 SmtpMail.Send(mtoMail)
