@@ -117,9 +117,7 @@ Public Class fclsHintSelection
         If CurrentQuestion.TextHint1.Length > 0 Then m_iNbrOfHints = m_iNbrOfHints + 1
         If CurrentQuestion.TextHint2.Length > 0 Then m_iNbrOfHints = m_iNbrOfHints + 1
         If CurrentQuestion.TextHint3.Length > 0 Then m_iNbrOfHints = m_iNbrOfHints + 1
-        If CurrentQuestion.AudioHint.Length > 0 Then
-            If IO.File.Exists(CurrentModule.GetAudioFilePath(CurrentQuestion.AudioHint)) Then m_iNbrOfHints = m_iNbrOfHints + 1
-        End If
+        If HasAudioHint Then m_iNbrOfHints = m_iNbrOfHints + 1
         picPictureHint.Visible = False
         If HasPictureHint Then m_iNbrOfHints = m_iNbrOfHints + 1
         If CurrentQuestion.HasWebHint Then m_iNbrOfHints = m_iNbrOfHints + 1
